@@ -1,0 +1,248 @@
+Imports System
+Imports CrystalDecisions.Shared
+Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Data
+Imports System.Data.OleDb
+
+
+Public Class SaveParameters
+    Public paramcount As Integer = 0
+    Public reppath As String
+
+    Private Sub SaveParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        Dim strCurParmVal As String
+        Dim iloc As Integer = 200
+        reppath = fullpath
+        Me.Height = 380
+
+
+        crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
+        filetype.SelectedItem = "PDF"
+
+
+        For Each pd As ParameterFieldDefinition In crParameterFieldDefinitions
+            strCurParmVal = pd.ValueType
+            ' Only parameters with an empty ReportName get an input and are counted in paramcount,
+            ' which BtnSave_Click uses to walk the input controls.
+            If pd.ReportName = "" Then
+                paramcount = paramcount + 1
+                ' The ValueType codes decide the input: date choices, a text box, a check box, or
+                ' a list of the parameter's default values.
+                If strCurParmVal = "9" Or strCurParmVal = "15" Or strCurParmVal = "10" Then
+                    Dim lbl As New Label
+                    lbl.Text = pd.Name
+                    lbl.Location = New Point(10, iloc)
+                    Dim dt As New ComboBox
+                    dt.Width = 200
+                    dt.Items.Add("Current Date")
+                    dt.Items.Add("Monday Of Last Week")
+                    dt.Items.Add("Sunday Of Last Week")
+                    dt.Items.Add("Monday Of Current Week")
+                    dt.Items.Add("Sunday Of Current Week")
+                    dt.Items.Add("Day 1 Of Current Month")
+                    dt.Items.Add("Last Day Of Current Month")
+                    dt.Location = New Point(160, iloc)
+                    dt.Name = pd.Name
+                    dt.SelectedIndex = 0
+                    ' Each input moves 40 pixels down and adds 40 to the height, so two inputs sit
+                    ' at y 200 and 240 and the form becomes 460 high.
+                    iloc = iloc + 40
+                    Me.Controls.Add(lbl)
+                    Me.Controls.Add(dt)
+                    Me.Height = Me.Height + 40
+
+                End If
+                If strCurParmVal = "6" Or strCurParmVal = "7" Then
+                    Dim lbl As New Label
+                    lbl.Text = pd.Name
+                    lbl.Location = New Point(10, iloc)
+                    Dim dt As New TextBox
+                    dt.Width = 100
+                    dt.Text = ""
+                    dt.Location = New Point(160, iloc)
+                    dt.Name = pd.Name
+
+                    iloc = iloc + 40
+                    Me.Controls.Add(lbl)
+                    Me.Controls.Add(dt)
+
+                    Me.Height = Me.Height + 40
+
+                End If
+                If strCurParmVal = "8" Then
+                    Dim lbl As New Label
+                    lbl.Text = pd.Name
+                    lbl.Location = New Point(10, iloc)
+                    Dim dt As New CheckBox
+                    dt.Width = 100
+                    dt.Text = ""
+                    dt.Location = New Point(160, iloc)
+                    dt.Name = pd.Name
+
+                    iloc = iloc + 40
+                    Me.Controls.Add(lbl)
+                    Me.Controls.Add(dt)
+                    Me.Height = Me.Height + 40
+                End If
+                If strCurParmVal = "11" Then
+                    Dim lbl As New Label
+                    lbl.Text = pd.Name
+                    lbl.Location = New Point(10, iloc)
+                    Dim dt As New ComboBox
+                    dt.Width = 200
+                    dt.Location = New Point(160, iloc)
+                    dt.Name = pd.Name
+                    Dim zz As Integer = 0
+                    For zz = 0 To pd.DefaultValues.Count - 1
+                        Dim objParameterDiscreteValue As ParameterDiscreteValue
+                        objParameterDiscreteValue = pd.DefaultValues(zz)
+                        dt.Items.Add(objParameterDiscreteValue.Value)
+                    Next
+                    iloc = iloc + 40
+                    ' With no default values the list is empty, and setting index 0 throws.
+                    dt.SelectedIndex = 0
+                    Me.Controls.Add(lbl)
+                    Me.Controls.Add(dt)
+                    Me.Height = Me.Height + 40
+                End If
+
+            End If
+
+
+        Next
+
+    End Sub
+
+    Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
+
+        Dim iloc As Integer = 2
+        Dim ds As DataSet = New DataSet()
+        Dim dt As DataTable = New DataTable("PlaylistParams")
+        Dim dr As DataRow
+        If System.IO.File.Exists(Application.StartupPath & "\playlistdetails.xml") Then
+            ds.ReadXml(Application.StartupPath & "\playlistdetails.xml")
+
+        End If
+
+        ' Reuses the PlaylistParams table when the file held one. Otherwise it builds the four
+        ' fixed columns plus parameter1 to parameter10, all strings.
+        If ds.Tables.Count > 0 Then
+            dt = ds.Tables("PlaylistParams")
+        Else
+            Dim column As DataColumn
+            column = New DataColumn("playlist")
+            column.DataType = System.Type.GetType("System.String")
+
+            dt.Columns.Add(column)
+
+            column = New DataColumn("reportname")
+            column.DataType = System.Type.GetType("System.String")
+            dt.Columns.Add(column)
+
+            column = New DataColumn("outputtype")
+            column.DataType = System.Type.GetType("System.String")
+            dt.Columns.Add(column)
+
+            column = New DataColumn("addeddate")
+            column.DataType = System.Type.GetType("System.String")
+            dt.Columns.Add(column)
+
+            For zz As Integer = 1 To 10
+                column = New DataColumn("parameter" & zz)
+                column.DataType = System.Type.GetType("System.String")
+                dt.Columns.Add(column)
+            Next
+        End If
+
+        Try
+            dr = dt.NewRow()
+            dr("playlist") = playlistname
+            dr("reportname") = reppath
+            dr("outputtype") = filetype.SelectedItem.ToString
+
+            For zz As Integer = 1 To paramcount
+                ' Controls(0) is Panel1, and each counted parameter is expected to add a label and
+                ' then its input, so the inputs sit at indexes 2, 4, 6 and so on. With two
+                ' parameters they are read from Controls(2) and Controls(4).
+                If TypeOf Me.Controls(iloc) Is ComboBox Then
+                    Dim cbo As ComboBox = Me.Controls(iloc)
+                    ' The schema built here has only parameter1 to parameter10, and a table read
+                    ' from file may have fewer. A missing parameterN column makes the assignment
+                    ' throw, so the column is added and the value written again.
+                    Try
+                        dr("parameter" & zz.ToString) = cbo.SelectedItem.ToString
+                    Catch ex As Exception
+                        Dim column As DataColumn
+                        column = New DataColumn("parameter" & zz)
+                        column.DataType = System.Type.GetType("System.String")
+                        dt.Columns.Add(column)
+                        dr("parameter" & zz.ToString) = cbo.SelectedItem.ToString
+                    End Try
+                End If
+                If TypeOf Me.Controls(iloc) Is TextBox Then
+                    Try
+                        dr("parameter" & zz.ToString) = Me.Controls(iloc).Text
+                    Catch ex As Exception
+                        Dim column As DataColumn
+                        column = New DataColumn("parameter" & zz)
+                        column.DataType = System.Type.GetType("System.String")
+                        dt.Columns.Add(column)
+                        dr("parameter" & zz.ToString) = Me.Controls(iloc).Text
+                    End Try
+                End If
+                If TypeOf Me.Controls(iloc) Is CheckBox Then
+                    Dim dtp As CheckBox = Me.Controls(iloc)
+                    Dim val As String
+                    ' The check box is stored as "1" or "0".
+                    If dtp.Checked Then val = "1" Else val = "0"
+                    Try
+                        dr("parameter" & zz.ToString) = val
+                    Catch ex As Exception
+                        Dim column As DataColumn
+                        column = New DataColumn("parameter" & zz)
+                        column.DataType = System.Type.GetType("System.String")
+                        dt.Columns.Add(column)
+                        dr("parameter" & zz.ToString) = val
+                    End Try
+                End If
+                iloc = iloc + 2
+            Next
+            ' Any failure above leaves the row out, but the file is still written below.
+            dt.Rows.Add(dr)
+        Catch ex As Exception
+
+        End Try
+
+        Try
+            ' A table read from the file already belongs to ds, so Add throws there and the
+            ' exception is ignored. Only a newly built table is actually added.
+            ds.Tables.Add(dt)
+        Catch ex As Exception
+
+        End Try
+        Try
+            ' Windows paths are case-insensitive, so this is the same file that was read.
+            ds.WriteXml(Application.StartupPath & "\Playlistdetails.xml")
+        Catch ex As Exception
+
+        End Try
+
+
+
+        ' This walks backwards so that removing a control does not shift the indexes still to be
+        ' visited. It stops at 1, so Panel1 at index 0 is kept.
+        For X As Integer = Me.Controls.Count - 1 To 1 Step -1
+            Me.Controls.RemoveAt(X)
+
+        Next
+        Me.Dispose()
+        Me.Close()
+    End Sub
+
+
+    Private Sub BtnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuit.Click
+        Me.Dispose()
+        Me.Close()
+    End Sub
+End Class
