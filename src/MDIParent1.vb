@@ -154,7 +154,7 @@ Public Class MDIParent1
 
         systemds.Clear()
         Try
-            systemds.ReadXml("c:\Users\Public\Documents\mirevel\crystaldt.txt")
+            systemds.ReadXml(datafolder & "\crystaldt.txt")
         Catch ex As Exception
             MsgBox("Error Reading file " + ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -177,7 +177,7 @@ Public Class MDIParent1
                 licstatus = "Trial Goes Left " & leftDays
                 ToolStripStatusLabel.TextAlign = ContentAlignment.MiddleCenter
                 Try
-                    systemds.WriteXml("c:\Users\Public\Documents\mirevel\crystaldt.txt")
+                    systemds.WriteXml(datafolder & "\crystaldt.txt")
                 Catch ex As Exception
                     MsgBox("Error Writing file " + ex.Message, MsgBoxStyle.Critical)
                 End Try

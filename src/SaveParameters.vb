@@ -120,8 +120,8 @@ Public Class SaveParameters
         Dim ds As DataSet = New DataSet()
         Dim dt As DataTable = New DataTable("PlaylistParams")
         Dim dr As DataRow
-        If System.IO.File.Exists(Application.StartupPath & "\playlistdetails.xml") Then
-            ds.ReadXml(Application.StartupPath & "\playlistdetails.xml")
+        If System.IO.File.Exists(datafolder & "\playlistdetails.txt") Then
+            ds.ReadXml(datafolder & "\playlistdetails.txt")
 
         End If
 
@@ -222,8 +222,7 @@ Public Class SaveParameters
 
         End Try
         Try
-            ' Windows paths are case-insensitive, so this is the same file that was read.
-            ds.WriteXml(Application.StartupPath & "\Playlistdetails.xml")
+            ds.WriteXml(datafolder & "\playlistdetails.txt")
         Catch ex As Exception
 
         End Try

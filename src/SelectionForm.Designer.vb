@@ -40,6 +40,7 @@ Partial Class SelectionForm
         Me.Add = New System.Windows.Forms.Button
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.RunReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ViewDetails = New System.Windows.Forms.ToolStripMenuItem
         Me.RemoveReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExecuteAndSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.AddDescriptionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -232,7 +233,7 @@ Partial Class SelectionForm
         '
         'ContextMenuStrip2
         '
-        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RunReportToolStripMenuItem, Me.RemoveReportToolStripMenuItem, Me.ExecuteAndSaveToolStripMenuItem, Me.AddDescriptionToolStripMenuItem})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RunReportToolStripMenuItem, Me.ViewDetails, Me.RemoveReportToolStripMenuItem, Me.ExecuteAndSaveToolStripMenuItem, Me.AddDescriptionToolStripMenuItem})
         Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
         Me.ContextMenuStrip2.Size = New System.Drawing.Size(196, 100)
         '
@@ -241,6 +242,12 @@ Partial Class SelectionForm
         Me.RunReportToolStripMenuItem.Name = "RunReportToolStripMenuItem"
         Me.RunReportToolStripMenuItem.Size = New System.Drawing.Size(195, 24)
         Me.RunReportToolStripMenuItem.Text = "Run Report"
+        '
+        'ViewDetails
+        '
+        Me.ViewDetails.Name = "ViewDetails"
+        Me.ViewDetails.Size = New System.Drawing.Size(195, 24)
+        Me.ViewDetails.Text = "View Details"
         '
         'RemoveReportToolStripMenuItem
         '
@@ -652,6 +659,7 @@ Partial Class SelectionForm
     Friend WithEvents Add As System.Windows.Forms.Button
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents RunReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewDetails As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RemoveReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ToolSBox As System.Windows.Forms.ToolStripTextBox

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports CrystalDecisions
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports System.Threading
@@ -95,12 +94,12 @@ Public Class SelectionForm
 
     Sub readxml()
 
-        If File.Exists("c:\Users\Public\Documents\mirevel\mylibrary.txt") = True Then
+        If File.Exists(datafolder & "\mylibrary.txt") = True Then
 
             ' ReadXml merges rows into existing tables, and writexml calls readxml after every
             ' save. Clearing first keeps rows from being loaded twice.
             ReportDS.Clear()
-            ReportDS.ReadXml("c:\Users\Public\Documents\mirevel\mylibrary.txt")
+            ReportDS.ReadXml(datafolder & "\mylibrary.txt")
 
             ' Table lookup by name ignores case, so "reports" finds the "Reports" table written by
             ' writexml.
@@ -257,7 +256,7 @@ Public Class SelectionForm
         Dim qfile As String
 
         Dim strArray() As String
-        strArray = Directory.GetFiles("c:\Users\Public\Documents\mirevel")
+        strArray = Directory.GetFiles(datafolder)
 
         For Each qfile In strArray
 
@@ -493,7 +492,7 @@ Public Class SelectionForm
         systemds.Tables(1).Rows(0)(4) = colwidth4
         systemds.Tables(1).Rows(0)(5) = colwidth5
 
-        systemds.WriteXml("c:\Users\Public\Documents\mirevel\crystaldt.txt")
+        systemds.WriteXml(datafolder & "\crystaldt.txt")
 
 
     End Sub
@@ -692,7 +691,7 @@ Public Class SelectionForm
 
         Try
 
-            dds.WriteXml("c:\Users\Public\Documents\mirevel\Playlist" & "_" & _
+            dds.WriteXml(datafolder & "\Playlist" & "_" & _
                                         playlist.Text & ".txt")
 
         Catch ex As Exception
@@ -743,7 +742,7 @@ Public Class SelectionForm
                 Dim paramrow() As DataRow = Nothing
 
 
-                playlistds.ReadXml("c:\Users\Public\Documents\mirevel\playlistdetails.txt")
+                playlistds.ReadXml(datafolder & "\playlistdetails.txt")
                 playlistparams = playlistds.Tables(0)
 
                 ' The lookup must use exactly the playlist name and full report path that were
@@ -856,7 +855,7 @@ Public Class SelectionForm
 
         ' Removing a playlist also removes the saved rules of every report in it.
         If mytreenode.Level = 0 Then
-            File.Delete("playlist_" & mytreenode.Text & ".txt")
+            File.Delete(datafolder & "\Playlist_" & mytreenode.Text & ".txt")
 
 
             For Each srn As TreeNode In mytreenode.Nodes
@@ -886,9 +885,9 @@ Public Class SelectionForm
         Dim pds As New DataSet
         Dim ii As Integer
 
-        If (File.Exists("c:\Users\Public\Documents\mirevel\Playlistdetails.txt")) Then
+        If (File.Exists(datafolder & "\playlistdetails.txt")) Then
 
-            pds.ReadXml("c:\Users\Public\Documents\mirevel\Playlistdetails.txt")
+            pds.ReadXml(datafolder & "\playlistdetails.txt")
             Dim ptable As DataTable
 
             ptable = pds.Tables("playlistparams")
@@ -906,7 +905,7 @@ Public Class SelectionForm
                 Next
 
 
-                pds.WriteXml("c:\Users\Public\Documents\mirevel\Playlistdetails.txt")
+                pds.WriteXml(datafolder & "\playlistdetails.txt")
             End If
 
         End If
@@ -952,9 +951,9 @@ Public Class SelectionForm
 
             newrep.Load(filepath, OpenReportMethod.OpenReportByTempCopy)
 
-            ' Scans back from the end of the path to the last backslash. acount finishes one
+            ' Scans back from the end of the path to the last backslash or slash. acount finishes one
             ' position to the left of it.
-            While cmprstring <> "\"
+            While cmprstring <> "\" And cmprstring <> "/"
                 cmprstring = Mid(filepath, acount, 1)
                 acount = acount - 1
 
@@ -1087,7 +1086,7 @@ Public Class SelectionForm
         Dim repdatatable As DataTable
 
 
-        repfds.ReadXml("c:\Users\Public\Documents\mirevel\playlistdetails.txt")
+        repfds.ReadXml(datafolder & "\playlistdetails.txt")
         repdatatable = repfds.Tables(0)
         reportrow = repdatatable.Select("playlist='" & filtertext(saveplaylist) & _
                            "' and reportname = '" & filtertext(fullpath) & "'")
@@ -1282,7 +1281,7 @@ Public Class SelectionForm
         Dim repdatatable As DataTable
 
 
-        repfds.ReadXml("c:\Users\Public\Documents\mirevel\playlistdetails.txt")
+        repfds.ReadXml(datafolder & "\playlistdetails.txt")
         repdatatable = repfds.Tables(0)
         reportrow = repdatatable.Select("playlist='" & filtertext(saveplaylist) & _
                            "' and reportname = '" & filtertext(fullpath) & "'")
@@ -1742,7 +1741,7 @@ Public Class SelectionForm
 
         Next
         dss2.Tables.Add(playlistdt)
-        dss2.WriteXml("c:\Users\Public\Documents\mirevel\MyLibrary.txt")
+        dss2.WriteXml(datafolder & "\mylibrary.txt")
 
         readxml()
     End Sub
@@ -1752,7 +1751,7 @@ Public Class SelectionForm
         writexml()
     End Sub
 
-    Private Sub ViewDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewDetails.Click
 
 
         Dim frm As New ReportDetails()
@@ -1841,8 +1840,6 @@ Public Class SelectionForm
 
             Try
                 creport.Load(reportname, OpenReportMethod.OpenReportByTempCopy)
-                checkreportsecurity = False
-                Exit Function
             Catch ex As Exception
             End Try
 
@@ -1989,7 +1986,7 @@ Public Class SelectionForm
         systemds.Tables("databases").Rows(0)(2) = MDIParent1.encrypt(currpassword)
         systemds.Tables("databases").Rows(0)(1) = curruserid
 
-        systemds.WriteXml("c:\Users\Public\Documents\mirevel\crystaldt.txt")
+        systemds.WriteXml(datafolder & "\crystaldt.txt")
 
     End Sub
 
@@ -2010,7 +2007,7 @@ Public Class SelectionForm
                 filenoshow = 1
             End If
 
-            If checkreportsecurity(reportname) = False Then
+            If checkreportsecurity(reportname) = True Then
 
                 Dim paramcount As Integer
                 paramcount = creport.DataDefinition.ParameterFields.Count

@@ -1,0 +1,136 @@
+' Stand-in for the CrystalDecisions.Shared namespace of the report engine: only the members the
+' program calls.
+Namespace CrystalDecisions.Shared
+
+    Public Enum OpenReportMethod
+        OpenReportByDefault = 0
+        OpenReportByTempCopy = 1
+    End Enum
+
+    Public Enum ExportDestinationType
+        NoDestination = 0
+        DiskFile = 1
+    End Enum
+
+    Public Enum ExportFormatType
+        NoFormat = 0
+        WordForWindows = 3
+        Excel = 4
+        PortableDocFormat = 5
+        HTML40 = 7
+    End Enum
+
+    ''' <summary>The value types GetParameters and SaveParameters compare as numeric text.</summary>
+    Public Enum FieldValueType
+        NumberField = 6
+        CurrencyField = 7
+        BooleanField = 8
+        DateField = 9
+        TimeField = 10
+        StringField = 11
+        DateTimeField = 15
+    End Enum
+
+    Public Class ParameterValue
+    End Class
+
+    Public Class ParameterDiscreteValue
+        Inherits ParameterValue
+        Public Property Value As Object
+    End Class
+
+    Public Class ParameterValues
+        Private ReadOnly items As New List(Of ParameterValue)
+
+        Public Sub Add(ByVal value As ParameterValue)
+            items.Add(value)
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As ParameterValue
+            Get
+                Return items(index)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The report's parameters, main report and subreports together.</summary>
+    Public Class ParameterFields
+        Private ReadOnly total As Integer
+
+        Friend Sub New(ByVal count As Integer)
+            total = count
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return total
+            End Get
+        End Property
+    End Class
+
+    Public Class DiskFileDestinationOptions
+        Public Property DiskFileName As String
+    End Class
+
+    Public Class ExportOptions
+        Public Property ExportDestinationType As ExportDestinationType
+        Public Property ExportFormatType As ExportFormatType
+        Public Property DestinationOptions As Object
+    End Class
+
+    Public Class TableLogOnInfo
+    End Class
+
+    ''' <summary>
+    ''' One data source of a report. The logon it accepts comes from the report file: a user and
+    ''' password, integrated logon, or both.
+    ''' </summary>
+    Public Class ConnectionInfo
+        Public Property DatabaseName As String
+        Public Property IntegratedSecurity As Boolean
+        Friend AcceptedUser As String
+        Friend AcceptedPassword As String
+        Friend AcceptsIntegrated As Boolean
+        Private user As String
+        Private password As String
+
+        Public Sub SetLogon(ByVal userName As String, ByVal pass As String)
+            user = userName
+            password = pass
+        End Sub
+
+        Friend ReadOnly Property LogonAccepted As Boolean
+            Get
+                If IntegratedSecurity Then Return AcceptsIntegrated
+                Return AcceptedUser IsNot Nothing AndAlso user = AcceptedUser AndAlso password = AcceptedPassword
+            End Get
+        End Property
+    End Class
+
+    Public Class DataSourceConnections
+        Private ReadOnly items As List(Of ConnectionInfo)
+
+        Friend Sub New(ByVal connections As List(Of ConnectionInfo))
+            items = connections
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As ConnectionInfo
+            Get
+                Return items(index)
+            End Get
+        End Property
+    End Class
+
+End Namespace
