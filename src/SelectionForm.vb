@@ -1756,8 +1756,8 @@ Public Class SelectionForm
 
         Dim frm As New ReportDetails()
 
-        reportname = ReportList.CurrentRow.Cells("reportpath").Value _
-        & "\" & ReportList.CurrentRow.Cells("reportname").Value
+        reportname = ReportList.Rows(rowindex).Cells("reportpath").Value _
+        & "\" & ReportList.Rows(rowindex).Cells("reportname").Value
 
 
         frm.MdiParent = MDIParent1
