@@ -131,7 +131,7 @@ Public Class SelectionForm
                 column2.DataType = Type.GetType("System.String")
                 Reportdt.Columns.Add(column2)
 
-                Dim column3 As DataColumn = New DataColumn("AddedDate")
+                Dim column3 As DataColumn = New DataColumn("addeddate")
                 column3.DataType = Type.GetType("System.String")
                 Reportdt.Columns.Add(column3)
 
@@ -213,7 +213,7 @@ Public Class SelectionForm
             column2.DataType = Type.GetType("System.String")
             Reportdt.Columns.Add(column2)
 
-            Dim column3 As DataColumn = New DataColumn("AddedDate")
+            Dim column3 As DataColumn = New DataColumn("addeddate")
             column3.DataType = Type.GetType("System.String")
             Reportdt.Columns.Add(column3)
 

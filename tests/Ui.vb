@@ -191,6 +191,12 @@ Friend Module Ui
                                      End Sub)
     End Sub
 
+    ''' <summary>Answers the next file dialog with a report file.</summary>
+    Sub ChooseFile(ByVal dialogs As Dialogs, ByVal dialog As FileDialog, ByVal file As String)
+        dialog.FileName = file
+        dialogs.Answer("DialogForm", Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick())
+    End Sub
+
     ''' <summary>First start: the tips, then a scan of the sample reports' folder.</summary>
     Function StartWithLibrary(ByVal dialogs As Dialogs, ByVal data As TestData) As MDIParent1
         dialogs.Click("TipScreen", "OK_Button")
@@ -214,6 +220,8 @@ Friend Module Ui
     ''' <summary>Presses a mouse button on a cell of the report grid (row -1: the column header).</summary>
     Sub MouseOnGrid(ByVal sel As SelectionForm, ByVal row As Integer, ByVal button As MouseButtons, Optional ByVal clicks As Integer = 1, Optional ByVal column As Integer = 0)
         Dim cell As Drawing.Rectangle = sel.ReportList.GetCellDisplayRectangle(column, row, False)
+        ' The grid makes a pressed cell current before it tells the form.
+        If row >= 0 Then sel.ReportList.CurrentCell = sel.ReportList.Rows(row).Cells(column)
         CallPrivate(sel, "filelist_mousedown", sel.ReportList, New MouseEventArgs(button, clicks, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0))
         sel.ContextMenuStrip2.Close()
         Pump(100)
