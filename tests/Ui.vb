@@ -77,15 +77,15 @@ Friend Class Dialogs
     End Function
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        ' A default form instance is shown again after it is closed.
-        handling.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso f.Modal AndAlso Not handling.Contains(f) Then
+            If f.Visible AndAlso f.Modal AndAlso Not f.InvokeRequired AndAlso Not handling.Contains(f) Then
                 Dim name As String = f.GetType().Name
                 Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Seen.Add(name & ": " & If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
                 Dim index As Integer = answers.FindIndex(Function(a) a.Key = name)
+                ' A default form instance is shown again after it is closed: each showing is answered.
                 handling.Add(f)
+                AddHandler f.VisibleChanged, Sub() If Not f.Visible Then handling.Remove(f)
                 ' The answer runs after this tick, so that a dialog it opens gets answered too.
                 If index >= 0 Then
                     Dim action As Action(Of Form) = answers(index).Value
@@ -134,6 +134,17 @@ Friend Module Ui
                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                         f.Dispose()
                     Next
+                    ' The default form instances outlive the thread, so they are released with it.
+                    With Global.WindowsApplication1.My.MyProject.Forms
+                        .MDIParent1 = Nothing
+                        .SelectionForm = Nothing
+                        .getuserdetails = Nothing
+                        .GetParameters = Nothing
+                        .Lic = Nothing
+                        .ChgDescription = Nothing
+                        .AboutBox1 = Nothing
+                        .TipScreen = Nothing
+                    End With
                     dialogs.Dispose()
                 End Try
             End Sub)
@@ -184,7 +195,7 @@ Friend Module Ui
     ''' <summary>Answers the next folder dialog of the report library with a folder.</summary>
     Sub ChooseFolder(ByVal dialogs As Dialogs, ByVal folder As String)
         dialogs.Answer("DialogForm", Sub(f)
-                                         Dim sel As SelectionForm = Application.OpenForms.OfType(Of SelectionForm)().First()
+                                         Dim sel As SelectionForm = Application.OpenForms.OfType(Of SelectionForm)().Last(Function(x) Not x.InvokeRequired)
                                          sel.FolderDiag.SelectedPath = folder
                                          sel.reportfolder.SelectedPath = folder
                                          f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()

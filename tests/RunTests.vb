@@ -1,0 +1,91 @@
+Public Class RunTests
+
+    ''' <summary>Answers the parameter prompt of SalesByDate; gives the dates as the prompt shows them.</summary>
+    Friend Shared Function SalesParameters(ByVal d As Dialogs, Optional ByVal fileType As String = Nothing) As String()
+        Dim shown(1) As String
+        d.Answer("GetParameters", Sub(f)
+                                      CType(Dialogs.Find(f, "StartDate"), DateTimePicker).Value = New Date(2026, 3, 2)
+                                      CType(Dialogs.Find(f, "EndDate"), DateTimePicker).Value = New Date(2026, 3, 8)
+                                      CType(Dialogs.Find(f, "Region"), ComboBox).SelectedItem = "East"
+                                      If fileType IsNot Nothing Then CType(Dialogs.Find(f, "filetype"), ComboBox).SelectedItem = fileType
+                                      shown(0) = Dialogs.Find(f, "StartDate").Text
+                                      shown(1) = Dialogs.Find(f, "EndDate").Text
+                                      CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
+                                  End Sub)
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub RunReportAsksLogonAndParametersThenShowsTheValues()
+        Dim data As New TestData()
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   Logon(d)
+                   Dim shown As String() = SalesParameters(d)
+                   MouseOnGrid(sel, RowOf(sel, "SalesByDate.rpt"), MouseButtons.Left, clicks:=2)
+
+                   Pump()
+                   Dim text As String = Texts(main).Single()
+                   Assert.Contains("Report: Sales By Date", text)
+                   Assert.Contains("StartDate: " & shown(0), text)
+                   Assert.Contains("EndDate: " & shown(1), text)
+                   Assert.Contains("Region: East", text)
+
+                   ' The logon is saved: the next report opens without asking.
+                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Right)
+                   sel.RunReportToolStripMenuItem.PerformClick()
+                   Pump()
+                   Assert.Equal(2, Viewers(main).Length)
+                   Assert.Single(d.Seen, Function(s) s.StartsWith("getuserdetails"))
+                   Assert.Equal(3, data.Settings().Tables.Count)
+                   Assert.Empty(d.Messages())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelledLogonOpensNothingAndAWrongOneAsksAgain()
+        Dim data As New TestData()
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   d.Click("getuserdetails", "Cancel_Button")
+                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Left, clicks:=2)
+                   Pump()
+                   Assert.Empty(Viewers(main))
+                   Assert.Empty(d.Messages())
+                   Assert.Equal(2, data.Settings().Tables.Count)
+
+                   Logon(d, "wrong")
+                   Logon(d)
+                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Left, clicks:=2)
+                   Pump()
+                   Assert.Equal(3, d.Seen.Where(Function(s) s.StartsWith("getuserdetails")).Count())
+                   Assert.Single(Viewers(main))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteAndSaveWritesTheReportIntoTheChosenFolder()
+        Dim data As New TestData()
+        Dim target As String = TestData.NewFolder()
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   ChooseFolder(d, target)
+                   Logon(d)
+                   d.Answer("GetParameters", Sub(f)
+                                                 CType(Dialogs.Find(f, "filetype"), ComboBox).SelectedItem = "Microsoft Word"
+                                                 CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
+                                             End Sub)
+                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Right)
+                   sel.ExecuteAndSaveToolStripMenuItem.PerformClick()
+                   Pump()
+                   Dim saved As String = Path.Combine(target, "CustomerList" & Today.ToString("yyyyMMdd") & ".Doc")
+                   Assert.Equal({saved}, Directory.GetFiles(target))
+                   Assert.Equal("Report: Customer List" & vbLf & "Format: WordForWindows" & vbLf, File.ReadAllText(saved))
+                   Assert.Empty(Viewers(main))
+               End Sub)
+    End Sub
+
+End Class
