@@ -20,7 +20,7 @@ Public Module Runner
                     Console.WriteLine("FAIL " & info.TestDisplayName & ": " & info.ExceptionMessage & vbLf & info.ExceptionStackTrace)
                 End Sub
             runner.OnExecutionComplete = Sub(info) finished.Set()
-            runner.Start(Environment.GetEnvironmentVariable("TESTCLASS"), parallel:=False)
+            runner.Start(parallel:=False)
             finished.WaitOne()
             While runner.Status <> AssemblyRunnerStatus.Idle
                 Thread.Sleep(50)
