@@ -554,7 +554,7 @@ Public Class SelectionForm
                                        ReportList.Rows(ht.RowIndex).Cells("reportname").Value
 
                 rowindex = ht.RowIndex
-                ReportList.CurrentRow.Selected = False
+                ReportList.ClearSelection()
                 ReportList.Rows(rowindex).Selected = True
                 ContextMenuStrip2.Show(ReportList, New Point(e.X, e.Y))
             Else

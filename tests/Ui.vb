@@ -169,8 +169,14 @@ Friend Module Ui
         Dim main As MDIParent1 = Global.WindowsApplication1.My.MyProject.Forms.MDIParent1
         main.Show()
         Pump()
-        If Library(main) IsNot Nothing Then libraries.Add(Library(main))
+        If Library(main) IsNot Nothing Then Track(Library(main))
         Return main
+    End Function
+
+    ''' <summary>Notes a report library form, whose menu text boxes are released with the thread.</summary>
+    Function Track(ByVal sel As SelectionForm) As SelectionForm
+        libraries.Add(sel)
+        Return sel
     End Function
 
     Function Library(ByVal main As MDIParent1) As SelectionForm
@@ -231,8 +237,6 @@ Friend Module Ui
     ''' <summary>Presses a mouse button on a cell of the report grid (row -1: the column header).</summary>
     Sub MouseOnGrid(ByVal sel As SelectionForm, ByVal row As Integer, ByVal button As MouseButtons, Optional ByVal clicks As Integer = 1, Optional ByVal column As Integer = 0)
         Dim cell As Drawing.Rectangle = sel.ReportList.GetCellDisplayRectangle(column, row, False)
-        ' The grid makes a pressed cell current before it tells the form.
-        If row >= 0 Then sel.ReportList.CurrentCell = sel.ReportList.Rows(row).Cells(column)
         CallPrivate(sel, "filelist_mousedown", sel.ReportList, New MouseEventArgs(button, clicks, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0))
         sel.ContextMenuStrip2.Close()
         Pump(100)
