@@ -231,19 +231,19 @@ Public Class GetParameters
         For i As Integer = Me.Controls.Count - 1 To 7 Step -1
             Me.Controls.RemoveAt(i)
         Next i
-        Me.Dispose()
         MDIParent1.Focus()
         Me.Close()
+        Me.Dispose()
 
 
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         runreport = 0
-        Me.Dispose()
         MDIParent1.Focus()
 
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Sub Page_Unload(ByVal Sender As Object, ByVal E As EventArgs)

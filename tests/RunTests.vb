@@ -31,6 +31,8 @@ Public Class RunTests
                    Assert.Contains("StartDate: " & shown(0), text)
                    Assert.Contains("EndDate: " & shown(1), text)
                    Assert.Contains("Region: East", text)
+                   ' The prompt gives the main window back when it closes.
+                   Assert.True(main.Enabled)
 
                    ' The logon is saved: the next report opens without asking.
                    MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Right)
