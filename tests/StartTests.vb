@@ -16,9 +16,7 @@ Public Class StartTests
     Public Sub TrialCounterEndsAtZeroAndAnUndecodableCounterIsOver()
         Dim data As New TestData()
         Ui.Run(Sub(d)
-                   Dim ds As DataSet = data.Settings()
-                   ds.Tables(0).Rows(0)(0) = New MDIParent1().encrypt("daysleft1")
-                   ds.WriteXml(Path.Combine(data.Folder, "crystaldt.txt"))
+                   data.SetTrial(New MDIParent1().encrypt("daysleft1"))
                    Dim main As MDIParent1 = StartWithLibrary(d, data)
                    Assert.Equal("Trial Goes Left 1", Library(main).ToolStripStatusLabel1.Text)
                    main.Close()
@@ -30,8 +28,7 @@ Public Class StartTests
                    Assert.Equal("Trial Is Over Please Buy The Licence", main.ToolStripStatusLabel.Text)
                    main.Close()
 
-                   ds.Tables(0).Rows(0)(0) = "daysleft5"
-                   ds.WriteXml(Path.Combine(data.Folder, "crystaldt.txt"))
+                   data.SetTrial("daysleft5")
                    d.Click("Lic", "Cancel_Button")
                    Assert.Null(Library(Start()))
                End Sub)
@@ -41,9 +38,7 @@ Public Class StartTests
     Public Sub LicenceWithAKeyThatDoesNotFitLeavesTheCopyUnlicensed()
         Dim data As New TestData()
         Ui.Run(Sub(d)
-                   Dim ds As DataSet = data.Settings()
-                   ds.Tables(0).Rows(0)(0) = New MDIParent1().encrypt("daysleft0")
-                   ds.WriteXml(Path.Combine(data.Folder, "crystaldt.txt"))
+                   data.SetTrial(New MDIParent1().encrypt("daysleft0"))
                    d.Answer("Lic", Sub(f)
                                        ' A blank name is refused, then a name with a key made for another name is kept.
                                        Dialogs.Find(f, "TxtKey").Text = New MDIParent1().encrypt("Somebody Else")

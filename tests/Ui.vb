@@ -45,6 +45,13 @@ Friend Class TestData
         Return Path.Combine(Reports, name)
     End Function
 
+    ''' <summary>Writes the trial counter of the settings file as it is given.</summary>
+    Sub SetTrial(ByVal counter As String)
+        Dim ds As DataSet = Settings()
+        ds.Tables(0).Rows(0)(0) = counter
+        ds.WriteXml(Path.Combine(Folder, "crystaldt.txt"))
+    End Sub
+
     Function Settings() As DataSet
         Dim ds As New DataSet
         ds.ReadXml(Path.Combine(Folder, "crystaldt.txt"))

@@ -11,7 +11,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private document As XDocument
         Private connections As New List(Of ConnectionInfo)
         Private parameters As New List(Of ParameterFieldDefinition)
-        Private tableNames As New List(Of String)
+        Private reportTables As New List(Of Table)
 
         Public Property Name As String
         Public Property RecordSelectionFormula As String
@@ -34,7 +34,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             SummaryInfo.ReportAuthor = root.Element("author")?.Value
             SummaryInfo.ReportComments = root.Element("comments")?.Value
             RecordSelectionFormula = If(root.Element("selection")?.Value, "")
-            tableNames = root.Elements("table").Select(Function(t) t.Value).ToList()
+            reportTables = root.Elements("table").Select(Function(t) New Table(t.Value)).ToList()
             connections = New List(Of ConnectionInfo)
             For Each c As XElement In root.Elements("connection")
                 connections.Add(New ConnectionInfo With {
@@ -74,7 +74,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Public ReadOnly Property Database As Database
             Get
-                Return New Database(New Tables(tableNames))
+                Return New Database(New Tables(reportTables))
             End Get
         End Property
 
@@ -142,35 +142,17 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     Public Class ParameterFieldDefinitions
-        Implements IEnumerable
-
-        Private ReadOnly items As List(Of ParameterFieldDefinition)
+        Inherits ObjectModel.ReadOnlyCollection(Of ParameterFieldDefinition)
 
         Friend Sub New(ByVal definitions As List(Of ParameterFieldDefinition))
-            items = definitions
+            MyBase.New(definitions)
         End Sub
 
-        Public ReadOnly Property Count As Integer
+        Default Public Overloads ReadOnly Property Item(ByVal fieldName As String) As ParameterFieldDefinition
             Get
-                Return items.Count
+                Return Me.First(Function(d) d.Name = fieldName)
             End Get
         End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ParameterFieldDefinition
-            Get
-                Return items(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal fieldName As String) As ParameterFieldDefinition
-            Get
-                Return items.First(Function(d) d.Name = fieldName)
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return items.GetEnumerator()
-        End Function
     End Class
 
     Public Class ParameterFieldDefinition
@@ -217,23 +199,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     Public Class Tables
-        Private ReadOnly items As List(Of String)
+        Inherits ObjectModel.ReadOnlyCollection(Of Table)
 
-        Friend Sub New(ByVal names As List(Of String))
-            items = names
+        Friend Sub New(ByVal reportTables As List(Of Table))
+            MyBase.New(reportTables)
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Table
-            Get
-                Return New Table(items(index))
-            End Get
-        End Property
     End Class
 
     Public Class Table

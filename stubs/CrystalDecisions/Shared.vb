@@ -40,23 +40,7 @@ Namespace CrystalDecisions.Shared
     End Class
 
     Public Class ParameterValues
-        Private ReadOnly items As New List(Of ParameterValue)
-
-        Public Sub Add(ByVal value As ParameterValue)
-            items.Add(value)
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ParameterValue
-            Get
-                Return items(index)
-            End Get
-        End Property
+        Inherits ObjectModel.Collection(Of ParameterValue)
     End Class
 
     ''' <summary>The report's parameters, main report and subreports together.</summary>
@@ -114,23 +98,11 @@ Namespace CrystalDecisions.Shared
     End Class
 
     Public Class DataSourceConnections
-        Private ReadOnly items As List(Of ConnectionInfo)
+        Inherits ObjectModel.ReadOnlyCollection(Of ConnectionInfo)
 
         Friend Sub New(ByVal connections As List(Of ConnectionInfo))
-            items = connections
+            MyBase.New(connections)
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ConnectionInfo
-            Get
-                Return items(index)
-            End Get
-        End Property
     End Class
 
 End Namespace
