@@ -163,7 +163,7 @@ Partial Class SelectionForm
         Me.ReportList.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ReportList.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.ReportList.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.None
         Me.ReportList.BackgroundColor = System.Drawing.Color.White
         Me.ReportList.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.ReportList.CausesValidation = False

@@ -1681,9 +1681,9 @@ Public Class SelectionForm
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the library file from the grid rows, so it stores whichever table ReportList is
-    ''' bound to. Columns 2 to 4 are read by position and must stay in the order readxml creates.
-    ''' The closing readxml reloads the file so Reportdt and the grid match what was saved.
+    ''' Rebuilds the library file from the library table Reportdt, whatever the grid shows. Columns
+    ''' 2 to 4 are read by position and must stay in the order readxml creates. The closing readxml
+    ''' reloads the file so Reportdt and the grid match what was saved.
     ''' </summary>
     Sub writexml()
         Dim dss2 As New DataSet
@@ -1728,14 +1728,14 @@ Public Class SelectionForm
         playlistdt.Columns.Add(reportcolumn6)
         Dim row As Integer
 
-        For row = 0 To ReportList.Rows.Count - 1
+        For row = 0 To Reportdt.Rows.Count - 1
             dr = playlistdt.NewRow()
-            dr("reportname") = ReportList.Rows.Item(row).Cells("reportname").Value
-            dr("reportdescription") = ReportList.Rows.Item(row).Cells("reportdescription").Value
-            dr("reportauthor") = ReportList.Rows.Item(row).Cells(2).Value
-            dr("reportdatabase") = ReportList.Rows.Item(row).Cells(3).Value
-            dr("addeddate") = ReportList.Rows.Item(row).Cells(4).Value
-            dr("reportpath") = ReportList.Rows.Item(row).Cells("reportpath").Value
+            dr("reportname") = Reportdt.Rows(row)("reportname")
+            dr("reportdescription") = Reportdt.Rows(row)("reportdescription")
+            dr("reportauthor") = Reportdt.Rows(row)(2)
+            dr("reportdatabase") = Reportdt.Rows(row)(3)
+            dr("addeddate") = Reportdt.Rows(row)(4)
+            dr("reportpath") = Reportdt.Rows(row)("reportpath")
 
             playlistdt.Rows.Add(dr)
 
@@ -2143,18 +2143,27 @@ Public Class SelectionForm
 
     Private Sub RemoveReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveReportToolStripMenuItem.Click
 
-        Dim delrep As DataGridViewRow
-
-        For Each delrep In ReportList.SelectedRows
-            ' The grid row index is used as the table row index. That holds only while the grid is
-            ' bound to ReportDS.Tables(0) unsorted and unfiltered.
-            ReportDS.Tables(0).Rows.RemoveAt(delrep.Index)
+        For Each delrep As DataRow In selectedlibraryrows()
+            Reportdt.Rows.Remove(delrep)
         Next
 
         ReportList.Refresh()
         writexml()
 
     End Sub
+
+    ''' <summary>
+    ''' The library rows of the grid's selected rows, found by name and folder as addtodataset finds
+    ''' them, so that they are the same whatever the grid's sort order or search.
+    ''' </summary>
+    Function selectedlibraryrows() As List(Of DataRow)
+        Dim librows As New List(Of DataRow)
+        For Each selrow As DataGridViewRow In ReportList.SelectedRows
+            librows.AddRange(Reportdt.Select("reportname ='" & filtertext(selrow.Cells("reportname").Value) & _
+                             "' AND reportpath = '" & filtertext(selrow.Cells("reportpath").Value) & "'"))
+        Next
+        Return librows
+    End Function
 
     ''' <summary>
     ''' On Enter, filters the library by substring on the column whose header was right-clicked.
@@ -2238,15 +2247,44 @@ Public Class SelectionForm
     End Sub
 
 
+    ''' <summary>
+    ''' Binds the grid to the whole library again after a search, with the headers and saved widths
+    ''' that readxml gives it.
+    ''' </summary>
+    Sub showlibrary()
+
+        ReportList.DataSource = Reportdt
+
+        ReportList.Columns(0).HeaderText = "Report Name"
+        ReportList.Columns(1).HeaderText = "Report Description"
+        ReportList.Columns(1).ReadOnly = False
+        ReportList.Columns(2).HeaderText = "Report Author"
+        ReportList.Columns(3).HeaderText = "Report Database"
+        ReportList.Columns(4).HeaderText = "Added Date"
+        ReportList.Columns(5).HeaderText = "Report Path"
+
+        ReportList.Columns(0).Width = colwidth0
+        ReportList.Columns(1).Width = colwidth1
+        ReportList.Columns(2).Width = colwidth2
+        ReportList.Columns(3).Width = colwidth3
+        ReportList.Columns(4).Width = colwidth4
+        ReportList.Columns(5).Width = colwidth5
+
+        For i As Integer = 0 To 5
+            ReportList.Columns.Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+        Next
+
+        ReportList.Refresh()
+
+    End Sub
+
     Private Sub BtnClearFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClearFilter.Click
 
         TSBtnClear.Visible = False
 
         BtnClearFilter.Visible = False
 
-        ReportList.DataSource = Reportdt
-
-        ReportList.Refresh()
+        showlibrary()
 
     End Sub
 
@@ -2363,9 +2401,7 @@ Public Class SelectionForm
     Private Sub TSBtnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBtnClear.Click
         TSBtnClear.Visible = False
 
-        ReportList.DataSource = Reportdt
-
-        ReportList.Refresh()
+        showlibrary()
 
     End Sub
 
@@ -2404,15 +2440,12 @@ Public Class SelectionForm
 
         ChgDescription.ShowDialog()
 
-        Dim ii As Integer
+        For Each descrow As DataRow In selectedlibraryrows()
 
-        For ii = 0 To ReportList.SelectedRows.Count - 1
-
-
-            ReportList.SelectedRows(ii).Cells("reportdescription").Value = description
+            descrow("reportdescription") = description
 
             If updatereport = "yes" Then
-                reportname = ReportList.SelectedRows(ii).Cells("reportpath").Value & "\" & ReportList.SelectedRows(ii).Cells("reportname").Value
+                reportname = descrow("reportpath") & "\" & descrow("reportname")
                 creport.Load(reportname)
                 creport.SummaryInfo.ReportComments = description
 
@@ -2486,9 +2519,7 @@ Public Class SelectionForm
 
         ToolStripButton5.Visible = False
         ToolStripSeparator5.Visible = False
-        ReportList.DataSource = Reportdt
-
-        ReportList.Refresh()
+        showlibrary()
 
 
     End Sub

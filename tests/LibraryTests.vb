@@ -9,7 +9,7 @@ Public Class LibraryTests
     End Function
 
     <Fact>
-    Public Sub FolderScanFillsTheLibraryAndRestartReloadsItWithColumnWidths()
+    Public Sub FolderScanFillsTheLibraryAndRestartKeepsItAndAChangedColumnWidth()
         Dim data As New TestData()
         Directory.CreateDirectory(Path.Combine(data.Reports, "sub"))
         File.Copy(data.Report("StockLevels.rpt"), Path.Combine(data.Reports, "sub", "Stock2.rpt"))
@@ -24,16 +24,15 @@ Public Class LibraryTests
                    Assert.Contains("Stock2.rpt", LibraryFile(data))
                    Assert.Equal(Path.Combine(data.Reports, "sub"), CStr(sel.ReportList.Rows(RowOf(sel, "Stock2.rpt")).Cells("reportpath").Value))
 
-                   ' The grid fills its width, so the widths saved are the ones it laid out, not the shipped ones.
-                   Dim widths As Object() = data.Settings().Tables(1).Rows(0).ItemArray
-                   Assert.Equal(sel.ReportList.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) CStr(c.Width)), widths.Cast(Of String)())
-                   Assert.NotEqual("180", widths(0))
+                   Dim widths = Function() sel.ReportList.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Width)
+                   Assert.Equal({180, 260, 120, 120, 140, 300}, widths())
+                   sel.ReportList.Columns(2).Width = 155
+                   Assert.Equal("155", data.Settings().Tables(1).Rows(0)(2))
                    main.Close()
                    main = Start()
                    sel = Library(main)
                    Assert.Equal(4, sel.ReportList.Rows.Count)
-                   Assert.Equal({colwidth0, colwidth1, colwidth2, colwidth3, colwidth4, colwidth5}, widths.Select(Function(w) CInt(w)))
-                   Assert.Equal(widths.Select(Function(w) CInt(w)), sel.ReportList.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Width))
+                   Assert.Equal({180, 260, 155, 120, 140, 300}, widths())
                    Assert.Single(d.Seen, Function(s) s.StartsWith("TipScreen"))
                End Sub)
     End Sub
@@ -76,13 +75,7 @@ Public Class LibraryTests
                    Dim sel As SelectionForm = Library(StartWithLibrary(d, data))
                    For Each answer As Boolean In {False, True}
                        Dim text As String = "Weekly figures " & answer.ToString()
-                       d.Answer("ChgDescription", Sub(f)
-                                                      Dialogs.Find(f, "TxtDescription").Text = text
-                                                      CType(Dialogs.Find(f, "ChkUpdateReport"), CheckBox).Checked = answer
-                                                      CType(Dialogs.Find(f, "OK_Button"), Button).PerformClick()
-                                                  End Sub)
-                       MouseOnGrid(sel, RowOf(sel, "StockLevels.rpt"), MouseButtons.Right)
-                       sel.AddDescriptionToolStripMenuItem.PerformClick()
+                       Describe(d, sel, "StockLevels.rpt", text, answer)
                        Assert.Equal(text, sel.ReportList.Rows(RowOf(sel, "StockLevels.rpt")).Cells("reportdescription").Value)
                        Assert.Contains(text, LibraryFile(data))
                        Assert.Equal(answer, File.ReadAllText(data.Report("StockLevels.rpt")).Contains(text))
@@ -91,6 +84,67 @@ Public Class LibraryTests
                    MouseOnGrid(sel, RowOf(sel, "StockLevels.rpt"), MouseButtons.Right)
                    sel.AddDescriptionToolStripMenuItem.PerformClick()
                    Assert.Equal("Weekly figures True", sel.ReportList.Rows(RowOf(sel, "StockLevels.rpt")).Cells("reportdescription").Value)
+               End Sub)
+    End Sub
+
+    Private Shared Sub Describe(ByVal d As Dialogs, ByVal sel As SelectionForm, ByVal file As String, ByVal text As String, ByVal intoReport As Boolean)
+        d.Answer("ChgDescription", Sub(f)
+                                       Dialogs.Find(f, "TxtDescription").Text = text
+                                       CType(Dialogs.Find(f, "ChkUpdateReport"), CheckBox).Checked = intoReport
+                                       CType(Dialogs.Find(f, "OK_Button"), Button).PerformClick()
+                                   End Sub)
+        MouseOnGrid(sel, RowOf(sel, file), MouseButtons.Right)
+        sel.AddDescriptionToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Shared Sub Sort(ByVal sel As SelectionForm, ByVal column As String)
+        sel.ReportList.Sort(sel.ReportList.Columns(column), System.ComponentModel.ListSortDirection.Ascending)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAndDescribeTheClickedReportAfterASortOrASearchAndClearTheSearch()
+        Dim data As New TestData()
+        Dim other As String = TestData.NewFolder()
+        For Each file As String In {"SalesByDate.rpt", "StockLevels.rpt"}
+            IO.File.Move(data.Report(file), Path.Combine(other, file))
+        Next
+        Ui.Run(Sub(d)
+                   Dim sel As SelectionForm = Library(StartWithLibrary(d, data))
+                   ' The library holds CustomerList, SalesByDate, StockLevels in this order.
+                   For Each file As String In {"SalesByDate.rpt", "StockLevels.rpt"}
+                       ChooseFile(d, sel.newRepDiag, Path.Combine(other, file))
+                       sel.ToolStripButton4.PerformClick()
+                       Pump()
+                   Next
+
+                   ' The new text moves StockLevels from the middle to the end of the sorted grid.
+                   Sort(sel, "reportdescription")
+                   Describe(d, sel, "StockLevels.rpt", "Zero stock", True)
+                   Assert.Contains("Zero stock", File.ReadAllText(Path.Combine(other, "StockLevels.rpt")))
+                   Assert.DoesNotContain("Zero stock", File.ReadAllText(Path.Combine(other, "SalesByDate.rpt")))
+
+                   Sort(sel, "reportauthor")
+                   MouseOnGrid(sel, RowOf(sel, "SalesByDate.rpt"), MouseButtons.Right)
+                   sel.RemoveReportToolStripMenuItem.PerformClick()
+                   Assert.Equal({"CustomerList.rpt", "StockLevels.rpt"}, Names(sel))
+
+                   Search(sel, 0, "Stock")
+                   Describe(d, sel, "StockLevels.rpt", "Low stock", False)
+                   Assert.Contains("CustomerList.rpt", LibraryFile(data))
+                   Assert.Contains("Low stock", LibraryFile(data))
+                   Search(sel, 0, "Stock")
+                   MouseOnGrid(sel, 0, MouseButtons.Right)
+                   sel.RemoveReportToolStripMenuItem.PerformClick()
+                   Assert.Contains("CustomerList.rpt", LibraryFile(data))
+                   Assert.DoesNotContain("StockLevels.rpt", LibraryFile(data))
+
+                   Search(sel, 0, "zzz")
+                   sel.ToolStripButton5.PerformClick()
+                   Assert.Equal({"CustomerList.rpt"}, Names(sel))
+                   Assert.Equal({"Report Name", "Report Description", "Report Author", "Report Database", "Added Date", "Report Path"},
+                                sel.ReportList.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText))
+                   Assert.Equal({colwidth0, colwidth1, colwidth2, colwidth3, colwidth4, colwidth5},
+                                sel.ReportList.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Width))
                End Sub)
     End Sub
 
