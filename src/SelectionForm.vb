@@ -2020,6 +2020,8 @@ Public Class SelectionForm
 
                 Else
                     runreport = 1
+                    ' A report without parameters is asked only for the file type.
+                    If reptype = "save" Then GetParameters.ShowDialog()
 
                 End If
 
@@ -2040,11 +2042,6 @@ Public Class SelectionForm
                     Dim cexportoptions As New ExportOptions()
                     Dim exportdestination As String
                     Dim filnam As String
-
-
-                    crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
-
-                    GetParameters.ShowDialog()
 
                     Dim filename As String
 
@@ -2288,15 +2285,13 @@ Public Class SelectionForm
 
     End Sub
 
-    ''' <summary>
-    ''' If the folder dialog is cancelled, the folder chosen earlier stays in selfolders and the
-    ''' selected rows still run.
-    ''' </summary>
     Private Sub ExecuteAndSaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteAndSaveToolStripMenuItem.Click
         Dim foldbox As Integer = reportfolder.ShowDialog
 
         If foldbox = DialogResult.OK Then
             selfolders = reportfolder.SelectedPath
+        Else
+            Exit Sub
         End If
 
         Dim repval As DataGridViewRow

@@ -67,26 +67,57 @@ Public Class RunTests
                End Sub)
     End Sub
 
+    Private Shared Sub ExecuteAndSave(ByVal sel As SelectionForm, ByVal file As String)
+        MouseOnGrid(sel, RowOf(sel, file), MouseButtons.Right)
+        sel.ExecuteAndSaveToolStripMenuItem.PerformClick()
+        Pump()
+    End Sub
+
     <Fact>
-    Public Sub ExecuteAndSaveWritesTheReportIntoTheChosenFolder()
+    Public Sub ExecuteAndSaveAsksOnceAndWritesTheReportIntoTheChosenFolder()
         Dim data As New TestData()
         Dim target As String = TestData.NewFolder()
         Ui.Run(Sub(d)
                    Dim main As MDIParent1 = StartWithLibrary(d, data)
                    Dim sel As SelectionForm = Library(main)
                    ChooseFolder(d, target)
+                   ChooseFolder(d, target)
                    Logon(d)
                    d.Answer("GetParameters", Sub(f)
                                                  CType(Dialogs.Find(f, "filetype"), ComboBox).SelectedItem = "Microsoft Word"
                                                  CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
                                              End Sub)
-                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Right)
-                   sel.ExecuteAndSaveToolStripMenuItem.PerformClick()
-                   Pump()
-                   Dim saved As String = Path.Combine(target, "CustomerList" & Today.ToString("yyyyMMdd") & ".Doc")
-                   Assert.Equal({saved}, Directory.GetFiles(target))
-                   Assert.Equal("Report: Customer List" & vbLf & "Format: WordForWindows" & vbLf, File.ReadAllText(saved))
+                   Dim shown As String() = SalesParameters(d, "Microsoft Excel")
+                   ExecuteAndSave(sel, "CustomerList.rpt")
+                   ExecuteAndSave(sel, "SalesByDate.rpt")
+                   Dim stamp As String = Today.ToString("yyyyMMdd")
+                   Assert.Equal({"CustomerList" & stamp & ".Doc", "SalesByDate" & stamp & ".Xls"},
+                                Directory.GetFiles(target).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+                   Assert.Equal("Report: Customer List" & vbLf & "Format: WordForWindows" & vbLf, File.ReadAllText(Path.Combine(target, "CustomerList" & stamp & ".Doc")))
+                   Dim sales As String = File.ReadAllText(Path.Combine(target, "SalesByDate" & stamp & ".Xls"))
+                   Assert.Contains("StartDate: " & shown(0) & vbLf, sales)
+                   Assert.Contains("Region: East" & vbLf, sales)
+                   Assert.Equal(2, d.Seen.Where(Function(s) s.StartsWith("GetParameters")).Count())
                    Assert.Empty(Viewers(main))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteAndSaveCancelledAtTheFolderOrTheFileTypeWritesNothing()
+        Dim data As New TestData()
+        Dim target As String = TestData.NewFolder()
+        Ui.Run(Sub(d)
+                   Dim sel As SelectionForm = Library(StartWithLibrary(d, data))
+                   ' The folder dialog, left unanswered, is closed: the first of the session.
+                   ExecuteAndSave(sel, "CustomerList.rpt")
+                   Assert.DoesNotContain(d.Seen, Function(s) s.StartsWith("getuserdetails"))
+
+                   ChooseFolder(d, target)
+                   Logon(d)
+                   d.Click("GetParameters", "Button2")
+                   ExecuteAndSave(sel, "CustomerList.rpt")
+                   Assert.Contains(d.Seen, Function(s) s.StartsWith("GetParameters"))
+                   Assert.Empty(Directory.GetFiles(target))
                End Sub)
     End Sub
 
