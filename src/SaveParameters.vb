@@ -12,7 +12,8 @@ Public Class SaveParameters
     Private Sub SaveParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Dim strCurParmVal As String
-        Dim iloc As Integer = 200
+        ' The inputs go below Panel1, which keeps its size while the form grows.
+        Dim iloc As Integer = 330
         reppath = fullpath
         Me.Height = 380
 
@@ -46,7 +47,7 @@ Public Class SaveParameters
                     dt.Name = pd.Name
                     dt.SelectedIndex = 0
                     ' Each input moves 40 pixels down and adds 40 to the height, so two inputs sit
-                    ' at y 200 and 240 and the form becomes 460 high.
+                    ' at y 330 and 370 and the form becomes 460 high.
                     iloc = iloc + 40
                     Me.Controls.Add(lbl)
                     Me.Controls.Add(dt)

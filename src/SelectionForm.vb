@@ -525,9 +525,11 @@ Public Class SelectionForm
 
                 Next
 
-                ' A single left press on a row starts dragging the selected rows to a playlist.
+                ' A single left press on a row selects it and starts dragging it to a playlist.
                 ' DoDragDrop returns only when the drag ends, and the drop handler reads
                 ' ReportList.SelectedRows directly.
+                ReportList.ClearSelection()
+                ReportList.Rows(ht.RowIndex).Selected = True
                 ReportList.DoDragDrop(ReportList.SelectedRows, DragDropEffects.Copy)
 
             End If
@@ -742,19 +744,32 @@ Public Class SelectionForm
                 Dim paramrow() As DataRow = Nothing
 
 
-                playlistds.ReadXml(datafolder & "\playlistdetails.txt")
-                playlistparams = playlistds.Tables(0)
+                ' A report dropped with "Dont Set" has no rule row, and before the first rule is
+                ' saved there is no rules file.
+                If File.Exists(datafolder & "\playlistdetails.txt") Then
+                    playlistds.ReadXml(datafolder & "\playlistdetails.txt")
+                End If
 
-                ' The lookup must use exactly the playlist name and full report path that were
-                ' saved. paramrow(0) assumes at least one row matches.
-                paramrow = playlistparams.Select("playlist='" & filtertext(saveplaylist) & _
-                               "' and reportname = '" & filtertext(fullpath) & "'")
+                If playlistds.Tables.Count > 0 Then
+                    playlistparams = playlistds.Tables(0)
+
+                    ' The lookup must use exactly the playlist name and full report path that were
+                    ' saved.
+                    paramrow = playlistparams.Select("playlist='" & filtertext(saveplaylist) & _
+                                   "' and reportname = '" & filtertext(fullpath) & "'")
+                End If
 
                 crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
 
                 crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
 
-                If creport.ParameterFields.Count > 0 Then
+                If paramrow Is Nothing OrElse paramrow.Length = 0 Then
+
+                    ' Without saved rules the values are asked as Run Report asks them.
+                    GetParameters.ShowDialog()
+                    If runreport = 0 Then Continue For
+
+                ElseIf creport.ParameterFields.Count > 0 Then
 
                     For ii = 0 To creport.ParameterFields.Count - 1
 

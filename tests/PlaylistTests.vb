@@ -14,9 +14,28 @@ Public Class PlaylistTests
     Private Shared Sub Drop(ByVal sel As SelectionForm, ByVal file As String, ByVal target As TreeNode)
         sel.ReportList.ClearSelection()
         sel.ReportList.Rows(RowOf(sel, file)).Selected = True
+        DropOn(sel, target)
+    End Sub
+
+    ''' <summary>Drops the grid's selected reports onto a node of the playlist tree.</summary>
+    Private Shared Sub DropOn(ByVal sel As SelectionForm, ByVal target As TreeNode)
         Dim at As Drawing.Point = sel.LibraryTree.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2))
         CallPrivate(sel, "report1_DragDrop", sel.LibraryTree, New DragEventArgs(New DataObject(), 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))
         Pump(100)
+    End Sub
+
+    ''' <summary>
+    ''' Presses the left button on a report of the grid, which starts the program's drag, and drops
+    ''' the report on a node of the playlist tree. An Escape key message waiting in the window's queue
+    ''' ends the runtime's drag loop, as no real button is held.
+    ''' </summary>
+    Private Shared Sub PressAndDrop(ByVal sel As SelectionForm, ByVal file As String, ByVal target As TreeNode)
+        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post As Reflection.MethodInfo = xplat.GetMethod("PostMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        post.Invoke(Nothing, {sel.ReportList.Handle, [Enum].ToObject(msg, &H100), New IntPtr(Keys.Escape), IntPtr.Zero})
+        MouseOnGrid(sel, RowOf(sel, file), MouseButtons.Left)
+        DropOn(sel, target)
     End Sub
 
     ''' <summary>Fills the rules form that a drop opens and saves it.</summary>
@@ -127,6 +146,48 @@ Public Class PlaylistTests
                    Assert.Contains("Format: Excel", sales)
                    Assert.Contains("Region: West", sales)
                    Assert.Empty(d.Messages())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PressedReportIsDroppedItsRuleInputsShowAndRunPlaylistAsksForMissingRules()
+        Dim data As New TestData()
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   Dim node As TreeNode = NewPlaylist(sel, "Weekly Sales")
+                   sel.ReportList.Rows(RowOf(sel, "CustomerList.rpt")).Selected = True
+                   PressAndDrop(sel, "StockLevels.rpt", node)
+                   Assert.Equal({data.Reports & "\StockLevels.rpt"}, node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+                   ' Every label and input of the rules form is inside it and covers no other control.
+                   Dim rules As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   Dim shown As Control() = rules.Controls.Cast(Of Control)().ToArray()
+                   Assert.Equal(5, shown.Length)
+                   For Each c As Control In shown
+                       Assert.True(rules.ClientRectangle.Contains(c.Bounds), c.Text)
+                       Assert.DoesNotContain(shown, Function(o) o IsNot c AndAlso o.Bounds.IntersectsWith(c.Bounds))
+                   Next
+                   rules.BtnQuit.PerformClick()
+
+                   ' StockLevels has no saved rules: first no rules file at all, then no row in it.
+                   Logon(d)
+                   Dim runWith = Sub(minimum As String)
+                                     d.Answer("GetParameters", Sub(f)
+                                                                   Dialogs.Find(f, "MinQty").Text = minimum
+                                                                   CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
+                                                               End Sub)
+                                     sel.LibraryTree.SelectedNode = node
+                                     sel.RunPlaylistToolStripMenuItem.PerformClick()
+                                     Pump()
+                                     Assert.Contains(Texts(main), Function(t) t.Contains("MinQty: " & minimum & vbCrLf))
+                                 End Sub
+                   runWith("5")
+                   Drop(sel, "SalesByDate.rpt", node)
+                   SaveRules("PDF", "Current Date", "Current Date", "West")
+                   runWith("7")
+                   Assert.Equal(3, Viewers(main).Length)
+                   Assert.Contains(Texts(main), Function(t) t.Contains("Region: West"))
                End Sub)
     End Sub
 
