@@ -24,14 +24,9 @@ Public Class SelectionForm
         ' shown. The library and playlists are not loaded.
         If passedreport <> Nothing Then
             Me.WindowState = FormWindowState.Minimized
-            Dim frm As New ShowReport()
 
             reportname = passedreport
             runthereport("param")
-
-            frm.MdiParent = MDIParent1
-            frm.Show()
-            frm.TopMost = True
 
         Else
 
@@ -61,6 +56,23 @@ Public Class SelectionForm
             ToolStripStatusLabel1.Text = licstatus
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Started with passedreport, the viewer of the report that was run opens once this form is
+    ''' shown, so that the form, minimized, stays behind it.
+    ''' </summary>
+    Private Sub SelectionForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+
+        If passedreport <> Nothing And runreport = 1 Then
+            Me.WindowState = FormWindowState.Minimized
+            Dim frm As New ShowReport()
+
+            frm.MdiParent = MDIParent1
+            frm.Show()
+            frm.TopMost = True
+        End If
+
     End Sub
 
     ''' <summary>
