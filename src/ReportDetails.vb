@@ -34,6 +34,10 @@ Public Class ReportDetails
         For i = 0 To reptables.Count - 1
             TablesView.Rows.Add(reptables.Item(i).Name)
         Next
+
+        For i = 0 To Parameters.Count - 1
+            ParamView.Rows.Add(Parameters.Item(i).Name)
+        Next
         ' Replaces the "Report - " title set above, so the window shows only reportname.
         Me.Text = reportname
     End Sub

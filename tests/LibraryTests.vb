@@ -188,14 +188,21 @@ Public Class LibraryTests
         Ui.Run(Sub(d)
                    Dim main As MDIParent1 = StartWithLibrary(d, data)
                    Dim sel As SelectionForm = Library(main)
+                   Dim lines = Function(view As DataGridView) view.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value))
                    MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Right)
                    sel.ViewDetails.PerformClick()
                    Pump()
                    Dim details As ReportDetails = main.MdiChildren.OfType(Of ReportDetails)().Single()
                    Assert.Equal({"Customer List", "Sales Office", "{Customers.Active} = true"},
                                 {details.RepName.Text, details.Author.Text, details.Selcriteria.Text})
-                   Dim tables As String() = details.TablesView.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
-                   Assert.Equal({"Customers", "Towns"}, tables)
+                   Assert.Equal({"Customers", "Towns"}, lines(details.TablesView))
+                   Assert.Empty(lines(details.ParamView))
+
+                   MouseOnGrid(sel, RowOf(sel, "SalesByDate.rpt"), MouseButtons.Right)
+                   sel.ViewDetails.PerformClick()
+                   Pump()
+                   details = main.MdiChildren.OfType(Of ReportDetails)().Last()
+                   Assert.Equal({"StartDate", "EndDate", "Region"}, lines(details.ParamView))
                End Sub)
     End Sub
 

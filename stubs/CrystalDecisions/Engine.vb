@@ -62,7 +62,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Public ReadOnly Property ParameterFields As ParameterFields
             Get
-                Return New ParameterFields(parameters.Count)
+                Return New ParameterFields(parameters.Select(Function(p) New ParameterField With {.Name = p.Name}).ToList())
             End Get
         End Property
 

@@ -45,17 +45,15 @@ Namespace CrystalDecisions.Shared
 
     ''' <summary>The report's parameters, main report and subreports together.</summary>
     Public Class ParameterFields
-        Private ReadOnly total As Integer
+        Inherits ObjectModel.ReadOnlyCollection(Of ParameterField)
 
-        Friend Sub New(ByVal count As Integer)
-            total = count
+        Friend Sub New(ByVal fields As IList(Of ParameterField))
+            MyBase.New(fields)
         End Sub
+    End Class
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return total
-            End Get
-        End Property
+    Public Class ParameterField
+        Public Property Name As String
     End Class
 
     Public Class DiskFileDestinationOptions
