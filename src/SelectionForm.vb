@@ -2487,7 +2487,8 @@ Public Class SelectionForm
 
 
     ''' <summary>
-    ''' Opens the chosen file with the program registered for its type.
+    ''' Opens the chosen file with the program registered for its type; when that fails, the error's
+    ''' message is shown.
     ''' </summary>
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
 
@@ -2495,7 +2496,11 @@ Public Class SelectionForm
 
         If PDFfile = DialogResult.OK Then
 
-            Process.Start(OpenPDFFile.FileName)
+            Try
+                Process.Start(OpenPDFFile.FileName)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
 
         End If
 

@@ -20,6 +20,22 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub OpenDocumentsLeavesTheMainWindowOpen()
+        Dim data As New TestData()
+        Dim document As String = Path.Combine(TestData.NewFolder(), "Sales.pdf")
+        File.WriteAllText(document, "sales")
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   ChooseFile(d, sel.OpenPDFFile, document)
+                   sel.ToolStripButton2.PerformClick()
+                   Pump()
+                   Assert.False(main.IsDisposed)
+                   Assert.True(main.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WindowsMenuLaysOutTheWindowsAndClosesThemAll()
         Dim data As New TestData()
         Ui.Run(Sub(d)
