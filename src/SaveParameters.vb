@@ -34,6 +34,7 @@ Public Class SaveParameters
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
+                    lbl.AutoSize = True
                     Dim dt As New ComboBox
                     dt.Width = 200
                     dt.Items.Add("Current Date")
@@ -58,6 +59,7 @@ Public Class SaveParameters
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
+                    lbl.AutoSize = True
                     Dim dt As New TextBox
                     dt.Width = 100
                     dt.Text = ""
@@ -75,6 +77,7 @@ Public Class SaveParameters
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
+                    lbl.AutoSize = True
                     Dim dt As New CheckBox
                     dt.Width = 100
                     dt.Text = ""
@@ -90,6 +93,7 @@ Public Class SaveParameters
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
+                    lbl.AutoSize = True
                     Dim dt As New ComboBox
                     dt.Width = 200
                     dt.Location = New Point(160, iloc)

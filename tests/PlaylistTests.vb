@@ -160,13 +160,14 @@ Public Class PlaylistTests
                    PressAndDrop(sel, "StockLevels.rpt", node)
                    Assert.Equal({data.Reports & "\StockLevels.rpt"}, node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
 
-                   ' Every label and input of the rules form is inside it and covers no other control.
+                   ' Every label and input of the rules form is inside it, covers no other control, and a label shows its whole text.
                    Dim rules As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
                    Dim shown As Control() = rules.Controls.Cast(Of Control)().ToArray()
                    Assert.Equal(5, shown.Length)
                    For Each c As Control In shown
                        Assert.True(rules.ClientRectangle.Contains(c.Bounds), c.Text)
                        Assert.DoesNotContain(shown, Function(o) o IsNot c AndAlso o.Bounds.IntersectsWith(c.Bounds))
+                       If TypeOf c Is Label Then Assert.True(c.Width >= c.PreferredSize.Width, c.Text)
                    Next
                    rules.BtnQuit.PerformClick()
 
