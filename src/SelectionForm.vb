@@ -180,29 +180,7 @@ Public Class SelectionForm
             Else
 
                 ReportList.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-                ReportList.Columns(0).HeaderText = "Report Name"
-                ReportList.Columns(1).HeaderText = "Report Description"
-                ' Only the description column is made editable. The row template keeps the other
-                ' cells read-only.
-                ReportList.Columns(1).ReadOnly = False
-                ReportList.Columns(2).HeaderText = "Report Author"
-                ReportList.Columns(3).HeaderText = "Report Database"
-                ReportList.Columns(4).HeaderText = "Added Date"
-                ReportList.Columns(5).HeaderText = "Report Path"
-
-                ReportList.Columns(0).Width = colwidth0
-                ReportList.Columns(1).Width = colwidth1
-                ReportList.Columns(2).Width = colwidth2
-                ReportList.Columns(3).Width = colwidth3
-                ReportList.Columns(4).Width = colwidth4
-                ReportList.Columns(5).Width = colwidth5
-
-                Dim i As Integer
-                For i = 0 To 5
-                    ReportList.Columns.Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-                Next
-
-                ReportList.Refresh()
+                showlibrary()
 
             End If
         Else
@@ -2272,8 +2250,8 @@ Public Class SelectionForm
 
 
     ''' <summary>
-    ''' Binds the grid to the whole library again after a search, with the headers and saved widths
-    ''' that readxml gives it.
+    ''' Binds the grid to the whole library, with its headers and saved widths: when readxml has
+    ''' read the library file, and again when a search is cleared.
     ''' </summary>
     Sub showlibrary()
 
@@ -2281,6 +2259,8 @@ Public Class SelectionForm
 
         ReportList.Columns(0).HeaderText = "Report Name"
         ReportList.Columns(1).HeaderText = "Report Description"
+        ' Only the description column is made editable. The row template keeps the other
+        ' cells read-only.
         ReportList.Columns(1).ReadOnly = False
         ReportList.Columns(2).HeaderText = "Report Author"
         ReportList.Columns(3).HeaderText = "Report Database"
