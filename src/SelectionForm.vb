@@ -65,7 +65,6 @@ Public Class SelectionForm
     Private Sub SelectionForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         If passedreport <> Nothing And runreport = 1 Then
-            Me.WindowState = FormWindowState.Minimized
             Dim frm As New ShowReport()
 
             frm.MdiParent = MDIParent1
