@@ -80,6 +80,7 @@ Partial Class GetParameters
         '
         'filetype
         '
+        Me.filetype.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.filetype.Font = New System.Drawing.Font("Calibri", 10.0!)
         Me.filetype.ForeColor = System.Drawing.Color.Black
         Me.filetype.FormattingEnabled = True

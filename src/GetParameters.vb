@@ -27,9 +27,10 @@ Public Class GetParameters
             filetype.Visible = False
             Label2.Visible = False
         End If
-        ' Input rows start at y = 130, 40 px apart, and the form grows 40 px per row; the third
-        ' row sits at y = 210.
+        ' Input rows start at y = 130, or below the export type list when it shows, 40 px apart,
+        ' and the form grows 40 px per row.
         i = 130
+        If filenoshow = 1 Then i = filetype.Bottom + 12
 
         crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
         Dim seq As Integer = 0
@@ -202,9 +203,12 @@ Public Class GetParameters
                     parms.Add(discretevalue)
                     prmfields.ApplyCurrentValues(parms)
                 Else
-                    ' Every other input passes its Text; a date picker gives its displayed date
-                    ' string.
-                    discretevalue.Value = Me.Controls(controlindex).Text
+                    ' A date picker passes its date value; every other input passes its Text.
+                    If TypeOf Me.Controls(controlindex) Is DateTimePicker Then
+                        discretevalue.Value = CType(Me.Controls(controlindex), DateTimePicker).Value
+                    Else
+                        discretevalue.Value = Me.Controls(controlindex).Text
+                    End If
                     parms.Add(discretevalue)
 
                     prmfields.ApplyCurrentValues(parms)

@@ -38,6 +38,8 @@ Public Class ReportDetails
         For i = 0 To Parameters.Count - 1
             ParamView.Rows.Add(Parameters.Item(i).Name)
         Next
+        reports.Dispose()
+        reports.Close()
         ' Replaces the "Report - " title set above, so the window shows only reportname.
         Me.Text = reportname
     End Sub

@@ -105,6 +105,7 @@ Partial Class SaveParameters
         '
         'filetype
         '
+        Me.filetype.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.filetype.Font = New System.Drawing.Font("Calibri", 10.0!)
         Me.filetype.FormattingEnabled = True
         Me.filetype.Items.AddRange(New Object() {"PDF", "Microsoft Word", "Microsoft Excel"})

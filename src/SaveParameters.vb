@@ -105,8 +105,8 @@ Public Class SaveParameters
                         dt.Items.Add(objParameterDiscreteValue.Value)
                     Next
                     iloc = iloc + 40
-                    ' With no default values the list is empty, and setting index 0 throws.
-                    dt.SelectedIndex = 0
+                    ' With no default values the list is empty and the value is typed in.
+                    If dt.Items.Count > 0 Then dt.SelectedIndex = 0
                     Me.Controls.Add(lbl)
                     Me.Controls.Add(dt)
                     Me.Height = Me.Height + 40
@@ -174,15 +174,16 @@ Public Class SaveParameters
                     Dim cbo As ComboBox = Me.Controls(iloc)
                     ' The schema built here has only parameter1 to parameter10, and a table read
                     ' from file may have fewer. A missing parameterN column makes the assignment
-                    ' throw, so the column is added and the value written again.
+                    ' throw, so the column is added and the value written again. The list's text
+                    ' is the chosen item or, when none is chosen, what was typed.
                     Try
-                        dr("parameter" & zz.ToString) = cbo.SelectedItem.ToString
+                        dr("parameter" & zz.ToString) = cbo.Text
                     Catch ex As Exception
                         Dim column As DataColumn
                         column = New DataColumn("parameter" & zz)
                         column.DataType = System.Type.GetType("System.String")
                         dt.Columns.Add(column)
-                        dr("parameter" & zz.ToString) = cbo.SelectedItem.ToString
+                        dr("parameter" & zz.ToString) = cbo.Text
                     End Try
                 End If
                 If TypeOf Me.Controls(iloc) Is TextBox Then
@@ -213,10 +214,11 @@ Public Class SaveParameters
                 End If
                 iloc = iloc + 2
             Next
-            ' Any failure above leaves the row out, but the file is still written below.
             dt.Rows.Add(dr)
         Catch ex As Exception
-
+            ' A row that cannot be built is not saved: the failure is shown and the form stays.
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -229,7 +231,8 @@ Public Class SaveParameters
         Try
             ds.WriteXml(datafolder & "\playlistdetails.txt")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
 

@@ -497,8 +497,8 @@ Public Class SelectionForm
 
 
         If ht.RowIndex >= 0 Then
-            reportname = ReportList.Rows(ht.RowIndex).Cells(1).Value & "\" & _
-                    ReportList.Rows(ht.RowIndex).Cells(0).Value
+            reportname = ReportList.Rows(ht.RowIndex).Cells("reportpath").Value & "\" & _
+                    ReportList.Rows(ht.RowIndex).Cells("reportname").Value
         End If
 
         If e.Button = Windows.Forms.MouseButtons.Left And e.Clicks = 1 Then
@@ -597,6 +597,8 @@ Public Class SelectionForm
 
         checker = 0
         pnode = LibraryTree.GetNodeAt(dropLocation)
+        ' A drop below the last node lands on no playlist.
+        If pnode Is Nothing Then Exit Sub
 
         ' A drop on a report node goes to its parent playlist. The tree has only two levels, so
         ' one step up is enough.
@@ -654,7 +656,7 @@ Public Class SelectionForm
     ''' <summary>
     ''' Writes Playlist_&lt;name&gt;.txt with one "reportname" row per child node, in tree order, as
     ''' getplaylists reads it back. Write errors, such as characters not allowed in a file name, are
-    ''' ignored.
+    ''' shown.
     ''' </summary>
     Sub writeplaylist(ByVal Plistname As String, ByVal playlist As TreeNode)
 
@@ -686,7 +688,7 @@ Public Class SelectionForm
                                         playlist.Text & ".txt")
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -979,13 +981,12 @@ Public Class SelectionForm
 
             addtodataset(filename, crdescription, userinfovar, databasevar, datetimevar, parent, ReportDS, Reportdt)
 
-
-            newrep.Dispose()
-            newrep.Close()
-
         Catch ex As Exception
 
         End Try
+
+        newrep.Dispose()
+        newrep.Close()
 
 
     End Sub
@@ -1874,9 +1875,9 @@ Public Class SelectionForm
 
         ElseIf integratedsec = True Then
 
+            creport.Load(reportname, OpenReportMethod.OpenReportByTempCopy)
             Dim j As Integer = creport.DataSourceConnections.Count
             Dim i As Integer
-            creport.Load(reportname, OpenReportMethod.OpenReportByTempCopy)
 
             For i = 0 To j - 1
                 creport.DataSourceConnections.Item(i).IntegratedSecurity = True
@@ -2133,11 +2134,13 @@ Public Class SelectionForm
             End If
         Else
             MessageBox.Show("The Report File No Longer Exists")
-            ' A selected row is required. The missing file is flagged on it with "!" and a red
-            ' background.
-            ReportList.SelectedRows(0).HeaderCell.Value = "!"
-            ReportList.SelectedRows(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            ReportList.SelectedRows(0).DefaultCellStyle.BackColor = Color.Red
+            ' The missing file is flagged on the selected row, when there is one, with "!" and a
+            ' red background.
+            If ReportList.SelectedRows.Count > 0 Then
+                ReportList.SelectedRows(0).HeaderCell.Value = "!"
+                ReportList.SelectedRows(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                ReportList.SelectedRows(0).DefaultCellStyle.BackColor = Color.Red
+            End If
         End If
 
     End Sub
@@ -2315,8 +2318,8 @@ Public Class SelectionForm
     End Sub
 
     ''' <summary>
-    ''' crystalreptest is loaded only to count parameters. Reports without parameters export on a
-    ''' new thread; those with parameters run producereport on the calling thread.
+    ''' crystalreptest is loaded only to count parameters. Reports with or without parameters run
+    ''' producereport on the calling thread, which owns the grid and creport.
     ''' </summary>
     Sub runexecsave()
 
@@ -2346,10 +2349,7 @@ Public Class SelectionForm
 
                         Else
 
-                            Dim trd As New Threading.Thread(AddressOf producereport)
-
-
-                            trd.Start()
+                            producereport()
                         End If
 
                     End If
@@ -2358,6 +2358,9 @@ Public Class SelectionForm
 
 
                 End Try
+
+                crystalreptest.Dispose()
+                crystalreptest.Close()
 
             End If
         Else

@@ -55,7 +55,7 @@ Public Class CommandLineReport
 
     <Fact>
     Public Sub AReportPassedOnTheCommandLineRunsAloneInFrontAndNotWhenCancelled()
-        For Each report As String In {"CustomerList.rpt", "StockLevels.rpt"}
+        For Each report As String In {"CustomerList.rpt", "StockLevels.rpt", "Missing.rpt"}
             Dim info As New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName,
                                              """" & Reflection.Assembly.GetExecutingAssembly().Location & """ """ & Path.Combine(TestData.Root, "stubs", "reports", report) & """")
             info.UseShellExecute = False
@@ -71,9 +71,10 @@ Public Class CommandLineReport
                     Assert.Contains("in front: True", output)
                     Assert.Contains("dialogs: getuserdetails: Database Details" & vbLf, output)
                 Else
-                    ' The parameter prompt is cancelled.
+                    ' The parameter prompt is cancelled, or the report file is not there.
                     Assert.Contains("viewers: " & vbLf, output)
                 End If
+                Assert.Equal(report = "Missing.rpt", output.Contains("MessageBoxForm: The Report File No Longer Exists"))
             End Using
         Next
     End Sub

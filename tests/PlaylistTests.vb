@@ -19,7 +19,12 @@ Public Class PlaylistTests
 
     ''' <summary>Drops the grid's selected reports onto a node of the playlist tree.</summary>
     Private Shared Sub DropOn(ByVal sel As SelectionForm, ByVal target As TreeNode)
-        Dim at As Drawing.Point = sel.LibraryTree.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2))
+        DropAt(sel, New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2))
+    End Sub
+
+    ''' <summary>Drops the grid's selected reports at a point of the playlist tree.</summary>
+    Private Shared Sub DropAt(ByVal sel As SelectionForm, ByVal point As Drawing.Point)
+        Dim at As Drawing.Point = sel.LibraryTree.PointToScreen(point)
         CallPrivate(sel, "report1_DragDrop", sel.LibraryTree, New DragEventArgs(New DataObject(), 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))
         Pump(100)
     End Sub
@@ -30,10 +35,7 @@ Public Class PlaylistTests
     ''' ends the runtime's drag loop, as no real button is held.
     ''' </summary>
     Private Shared Sub PressAndDrop(ByVal sel As SelectionForm, ByVal file As String, ByVal target As TreeNode)
-        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
-        Dim post As Reflection.MethodInfo = xplat.GetMethod("PostMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
-        post.Invoke(Nothing, {sel.ReportList.Handle, [Enum].ToObject(msg, &H100), New IntPtr(Keys.Escape), IntPtr.Zero})
+        Post(sel.ReportList.Handle, &H100, Keys.Escape)
         MouseOnGrid(sel, RowOf(sel, file), MouseButtons.Left)
         DropOn(sel, target)
     End Sub
@@ -91,6 +93,9 @@ Public Class PlaylistTests
                    node.Expand()
                    Drop(sel, "SalesByDate.rpt", node.Nodes(1))
                    Drop(sel, "StockLevels.rpt", sel.LibraryTree.Nodes(0))
+                   ' Below the last node there is no playlist to drop on.
+                   DropAt(sel, New Drawing.Point(5, sel.LibraryTree.ClientSize.Height - 5))
+                   Assert.Equal(2, node.Nodes.Count)
                    Assert.Equal({"MessageBoxForm: The Report Already Exists In The Playlist",
                                  "MessageBoxForm: You cannot add reports to the My Playlists Header, Create a New List"}, d.Messages())
 
@@ -104,6 +109,34 @@ Public Class PlaylistTests
                    sel = Library(Start())
                    Assert.Equal({sales, data.Reports & "\CustomerList.rpt"},
                                 Playlist(sel, "Monthly Sales").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TypedRuleValuesAreSavedAndARulesFileThatCannotBeWrittenIsShown()
+        Dim data As New TestData()
+        File.WriteAllText(data.Report("Invoices.rpt"), "<report><connection database=""AccountsDB"" user=""reports"" password=""reports"" />" &
+                          "<parameter name=""AsAt"" type=""DateField"" /><parameter name=""CustomerGroup"" type=""StringField"" /></report>")
+        Ui.Run(Sub(d)
+                   Dim sel As SelectionForm = Library(StartWithLibrary(d, data))
+                   Dim node As TreeNode = NewPlaylist(sel, "Month End")
+                   ' CustomerGroup has no default values: its list is empty and its value typed.
+                   Drop(sel, "Invoices.rpt", node)
+                   Dim rulesForm As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   TypeInto(CType(rulesForm.Controls(2), ComboBox), "3/2/2026")
+                   TypeInto(CType(rulesForm.Controls(4), ComboBox), "Trade")
+                   rulesForm.BtnSave.PerformClick()
+                   Dim row As DataRow = Rules(data).Rows.Cast(Of DataRow)().Single()
+                   Assert.Equal({"3/2/2026", "Trade"}, {row("parameter1"), row("parameter2")})
+
+                   ' A rules file that cannot be written is shown, and the form stays for another try.
+                   File.Delete(Path.Combine(data.Folder, "playlistdetails.txt"))
+                   Directory.CreateDirectory(Path.Combine(data.Folder, "playlistdetails.txt"))
+                   Drop(sel, "CustomerList.rpt", node)
+                   rulesForm = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   rulesForm.BtnSave.PerformClick()
+                   Assert.Single(d.Messages())
+                   Assert.True(rulesForm.Visible)
                End Sub)
     End Sub
 

@@ -1,18 +1,16 @@
 Public Class RunTests
 
-    ''' <summary>Answers the parameter prompt of SalesByDate; gives the dates as the prompt shows them.</summary>
+    ''' <summary>Answers the parameter prompt of SalesByDate; gives the dates as the report shows its date values.</summary>
     Friend Shared Function SalesParameters(ByVal d As Dialogs, Optional ByVal fileType As String = Nothing) As String()
-        Dim shown(1) As String
+        Dim dates As Date() = {New Date(2026, 3, 2), New Date(2026, 3, 8)}
         d.Answer("GetParameters", Sub(f)
-                                      CType(Dialogs.Find(f, "StartDate"), DateTimePicker).Value = New Date(2026, 3, 2)
-                                      CType(Dialogs.Find(f, "EndDate"), DateTimePicker).Value = New Date(2026, 3, 8)
+                                      CType(Dialogs.Find(f, "StartDate"), DateTimePicker).Value = dates(0)
+                                      CType(Dialogs.Find(f, "EndDate"), DateTimePicker).Value = dates(1)
                                       CType(Dialogs.Find(f, "Region"), ComboBox).SelectedItem = "East"
                                       If fileType IsNot Nothing Then CType(Dialogs.Find(f, "filetype"), ComboBox).SelectedItem = fileType
-                                      shown(0) = Dialogs.Find(f, "StartDate").Text
-                                      shown(1) = Dialogs.Find(f, "EndDate").Text
                                       CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
                                   End Sub)
-        Return shown
+        Return dates.Select(Function(x) Convert.ToString(x)).ToArray()
     End Function
 
     <Fact>
@@ -67,6 +65,29 @@ Public Class RunTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub IntegratedSecurityTickedAtTheLogonServesTheNextReport()
+        Dim data As New TestData()
+        Ui.Run(Sub(d)
+                   Dim main As MDIParent1 = StartWithLibrary(d, data)
+                   Dim sel As SelectionForm = Library(main)
+                   ' CustomerList takes no integrated logon: the prompt comes again and is cancelled.
+                   d.Answer("getuserdetails", Sub(f)
+                                                  CType(Dialogs.Find(f, "Intsec"), CheckBox).Checked = True
+                                                  CType(Dialogs.Find(f, "OK_Button"), Button).PerformClick()
+                                              End Sub)
+                   d.Click("getuserdetails", "Cancel_Button")
+                   MouseOnGrid(sel, RowOf(sel, "CustomerList.rpt"), MouseButtons.Left, clicks:=2)
+                   Pump()
+                   d.Click("GetParameters", "Button1")
+                   MouseOnGrid(sel, RowOf(sel, "StockLevels.rpt"), MouseButtons.Right)
+                   sel.RunReportToolStripMenuItem.PerformClick()
+                   Pump()
+                   Assert.Equal(2, d.Seen.Where(Function(s) s.StartsWith("getuserdetails")).Count())
+                   Assert.Contains("Report: Stock Levels", Texts(main).Single())
+               End Sub)
+    End Sub
+
     Private Shared Sub ExecuteAndSave(ByVal sel As SelectionForm, ByVal file As String)
         MouseOnGrid(sel, RowOf(sel, file), MouseButtons.Right)
         sel.ExecuteAndSaveToolStripMenuItem.PerformClick()
@@ -83,8 +104,10 @@ Public Class RunTests
                    ChooseFolder(d, target)
                    ChooseFolder(d, target)
                    Logon(d)
+                   ' The output type is one of the list: what is typed over it leaves the choice.
                    d.Answer("GetParameters", Sub(f)
                                                  CType(Dialogs.Find(f, "filetype"), ComboBox).SelectedItem = "Microsoft Word"
+                                                 TypeInto(CType(Dialogs.Find(f, "filetype"), ComboBox), "Word")
                                                  CType(Dialogs.Find(f, "Button1"), Button).PerformClick()
                                              End Sub)
                    Dim shown As String() = SalesParameters(d, "Microsoft Excel")

@@ -253,4 +253,23 @@ Friend Module Ui
         Return Viewers(main).Select(Function(v) v.CRViewer.Text).ToArray()
     End Function
 
+    ''' <summary>Puts a window message in the queue of a window, as the display does.</summary>
+    Sub Post(ByVal handle As IntPtr, ByVal message As Integer, ByVal wParam As Integer)
+        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post As MethodInfo = xplat.GetMethod("PostMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        post.Invoke(Nothing, {handle, [Enum].ToObject(msg, message), New IntPtr(wParam), IntPtr.Zero})
+    End Sub
+
+    ''' <summary>Types over the text of a list box, key by key, where the list lets a value be typed.</summary>
+    Sub TypeInto(ByVal box As ComboBox, ByVal text As String)
+        Dim edit As Control = CType(GetType(ComboBox).GetField("textbox_ctrl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box), Control)
+        box.Focus()
+        box.SelectAll()
+        For Each c As Char In text
+            Post(If(edit, box).Handle, &H102, AscW(c))
+        Next
+        Pump(100)
+    End Sub
+
 End Module
