@@ -27,7 +27,7 @@ Partial Class SelectionForm
         Me.LibraryTree = New System.Windows.Forms.TreeView
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.TeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.RunPlaylistReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RemoveFromListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RunPlaylistToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RunSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -118,15 +118,15 @@ Partial Class SelectionForm
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TeToolStripMenuItem, Me.RemoveFromListToolStripMenuItem, Me.RunPlaylistToolStripMenuItem, Me.RunSaveToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RunPlaylistReportToolStripMenuItem, Me.RemoveFromListToolStripMenuItem, Me.RunPlaylistToolStripMenuItem, Me.RunSaveToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(197, 100)
         '
-        'TeToolStripMenuItem
+        'RunPlaylistReportToolStripMenuItem
         '
-        Me.TeToolStripMenuItem.Name = "TeToolStripMenuItem"
-        Me.TeToolStripMenuItem.Size = New System.Drawing.Size(196, 24)
-        Me.TeToolStripMenuItem.Text = "Run Report"
+        Me.RunPlaylistReportToolStripMenuItem.Name = "RunPlaylistReportToolStripMenuItem"
+        Me.RunPlaylistReportToolStripMenuItem.Size = New System.Drawing.Size(196, 24)
+        Me.RunPlaylistReportToolStripMenuItem.Text = "Run Report"
         '
         'RemoveFromListToolStripMenuItem
         '
@@ -646,7 +646,7 @@ Partial Class SelectionForm
     End Sub
     Friend WithEvents LibraryTree As System.Windows.Forms.TreeView
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents TeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RunPlaylistReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RemoveFromListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BtnSearch As System.Windows.Forms.Button
     Friend WithEvents FolderDiag As System.Windows.Forms.FolderBrowserDialog

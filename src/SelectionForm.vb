@@ -293,9 +293,9 @@ Public Class SelectionForm
     ''' <summary>
     ''' Level 0 nodes are playlists (or the "My Playlists" header) and get Run Playlist. Level 1
     ''' nodes hold full report paths and get Run Report. reportname takes the node text, which is
-    ''' the path TeToolStripMenuItem_Click opens.
+    ''' the path RunPlaylistReportToolStripMenuItem_Click opens.
     ''' </summary>
-    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LibraryTree.MouseUp
+    Private Sub LibraryTree_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LibraryTree.MouseUp
 
         Dim mymenu As New ContextMenu()
 
@@ -311,17 +311,17 @@ Public Class SelectionForm
 
                 If mytreenode.Level = 0 Then
                     RunPlaylistToolStripMenuItem.Visible = True
-                    TeToolStripMenuItem.Visible = False
+                    RunPlaylistReportToolStripMenuItem.Visible = False
                 Else
                     RunPlaylistToolStripMenuItem.Visible = False
-                    TeToolStripMenuItem.Visible = True
+                    RunPlaylistReportToolStripMenuItem.Visible = True
                 End If
 
                 RemoveFromListToolStripMenuItem.Visible = True
 
             Else
                 RunPlaylistToolStripMenuItem.Visible = False
-                TeToolStripMenuItem.Visible = False
+                RunPlaylistReportToolStripMenuItem.Visible = False
                 RemoveFromListToolStripMenuItem.Visible = False
             End If
 
@@ -333,7 +333,7 @@ Public Class SelectionForm
     ''' Opens the report in reportname in a viewer. With parameters, runreport as left after
     ''' GetParameters decides whether the viewer opens. Without parameters it is set to 1 here.
     ''' </summary>
-    Private Sub TeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeToolStripMenuItem.Click
+    Private Sub RunPlaylistReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunPlaylistReportToolStripMenuItem.Click
 
         If File.Exists(reportname) = True Then
 
@@ -490,7 +490,7 @@ Public Class SelectionForm
 
     End Sub
 
-    Private Sub filelist_mousedown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ReportList.MouseDown
+    Private Sub ReportList_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ReportList.MouseDown
 
 
         Dim ht As Windows.Forms.DataGridView.HitTestInfo = ReportList.HitTest(e.X, e.Y)
@@ -566,7 +566,7 @@ Public Class SelectionForm
 
     End Sub
 
-    Private Sub Librarytree_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LibraryTree.ItemDrag
+    Private Sub LibraryTree_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LibraryTree.ItemDrag
 
         Try
 
@@ -581,11 +581,11 @@ Public Class SelectionForm
     End Sub
 
 
-    Private Sub report1_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LibraryTree.DragEnter
+    Private Sub LibraryTree_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LibraryTree.DragEnter
         e.Effect = DragDropEffects.Copy
     End Sub
 
-    Private Sub report1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LibraryTree.DragDrop
+    Private Sub LibraryTree_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LibraryTree.DragDrop
 
         Dim tv As TreeView = sender
         ' Drop coordinates arrive in screen space and must be converted before GetNodeAt.

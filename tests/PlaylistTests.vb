@@ -25,7 +25,7 @@ Public Class PlaylistTests
     ''' <summary>Drops the grid's selected reports at a point of the playlist tree.</summary>
     Private Shared Sub DropAt(ByVal sel As SelectionForm, ByVal point As Drawing.Point)
         Dim at As Drawing.Point = sel.LibraryTree.PointToScreen(point)
-        CallPrivate(sel, "report1_DragDrop", sel.LibraryTree, New DragEventArgs(New DataObject(), 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+        CallPrivate(sel, "LibraryTree_DragDrop", sel.LibraryTree, New DragEventArgs(New DataObject(), 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))
         Pump(100)
     End Sub
 

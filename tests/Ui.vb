@@ -244,7 +244,7 @@ Friend Module Ui
     ''' <summary>Presses a mouse button on a cell of the report grid (row -1: the column header).</summary>
     Sub MouseOnGrid(ByVal sel As SelectionForm, ByVal row As Integer, ByVal button As MouseButtons, Optional ByVal clicks As Integer = 1, Optional ByVal column As Integer = 0)
         Dim cell As Drawing.Rectangle = sel.ReportList.GetCellDisplayRectangle(column, row, False)
-        CallPrivate(sel, "filelist_mousedown", sel.ReportList, New MouseEventArgs(button, clicks, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0))
+        CallPrivate(sel, "ReportList_MouseDown", sel.ReportList, New MouseEventArgs(button, clicks, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0))
         sel.ContextMenuStrip2.Close()
         Pump(100)
     End Sub
