@@ -5,7 +5,7 @@ Imports CrystalDecisions.Shared
 Public Class GetParameters
 
     Private Sub GetParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim pname As String
+        Dim paramtype As FieldValueType
         Dim i As Integer
         Me.Text = "Get Parameters For - " & reportname
         Me.LblRepName.Text = reportname
@@ -37,15 +37,13 @@ Public Class GetParameters
 
         For Each crParameterFieldDefinition As ParameterFieldDefinition In crParameterFieldDefinitions
 
-            ' Assigning the enum to a String gives its number, so the value types are compared as
-            ' numeric text.
-            pname = crParameterFieldDefinition.ValueType
+            paramtype = crParameterFieldDefinition.ValueType
 
             ' Only parameters with an empty ReportName get an input; Button1_Click skips the same
             ' ones so control indexes stay aligned.
             If crParameterFieldDefinition.ReportName = "" Then
 
-                If pname = "9" Or pname = "15" Or pname = "10" Then
+                If paramtype = FieldValueType.DateField Or paramtype = FieldValueType.DateTimeField Or paramtype = FieldValueType.TimeField Then
                     Dim dtp As DateTimePicker
                     Dim lbl As Label
                     lbl = New Label
@@ -63,7 +61,7 @@ Public Class GetParameters
                     Controls.Add(dtp)
                     Me.Height = Me.Height + 40
 
-                ElseIf pname = "6" Or pname = "7" Then
+                ElseIf paramtype = FieldValueType.NumberField Or paramtype = FieldValueType.CurrencyField Then
                     Dim tbox As TextBox
                     Dim lbl As Label
                     lbl = New Label
@@ -82,7 +80,7 @@ Public Class GetParameters
                     Controls.Add(tbox)
                     Me.Height = Me.Height + 40
 
-                ElseIf pname = "8" Then
+                ElseIf paramtype = FieldValueType.BooleanField Then
                     Dim tboolean As CheckBox
                     Dim lbl As Label
                     lbl = New Label
@@ -101,7 +99,7 @@ Public Class GetParameters
                     Controls.Add(tboolean)
                     Me.Height = Me.Height + 40
 
-                ElseIf pname = "11" Then
+                ElseIf paramtype = FieldValueType.StringField Then
                     Dim lbl As Label
                     lbl = New Label
                     lbl.Text = crParameterFieldDefinition.Name
@@ -116,9 +114,9 @@ Public Class GetParameters
                         cbox.Location = New Point(160, i)
                         cbox.Name = crParameterFieldDefinition.Name
                         For iloop As Integer = 0 To crParameterFieldDefinition.DefaultValues.Count - 1
-                            Dim discretevbalues As ParameterDiscreteValue
-                            discretevbalues = crParameterFieldDefinition.DefaultValues(iloop)
-                            cbox.Items.Add(discretevbalues.Value)
+                            Dim defaultvalue As ParameterDiscreteValue
+                            defaultvalue = crParameterFieldDefinition.DefaultValues(iloop)
+                            cbox.Items.Add(defaultvalue.Value)
                         Next iloop
 
                         i = i + 40

@@ -11,7 +11,7 @@ Public Class SaveParameters
 
     Private Sub SaveParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim strCurParmVal As String
+        Dim paramtype As FieldValueType
         ' The inputs go below Panel1, which keeps its size while the form grows.
         Dim iloc As Integer = 330
         reppath = fullpath
@@ -23,14 +23,14 @@ Public Class SaveParameters
 
 
         For Each pd As ParameterFieldDefinition In crParameterFieldDefinitions
-            strCurParmVal = pd.ValueType
+            paramtype = pd.ValueType
             ' Only parameters with an empty ReportName get an input and are counted in paramcount,
             ' which BtnSave_Click uses to walk the input controls.
             If pd.ReportName = "" Then
                 paramcount = paramcount + 1
-                ' The ValueType codes decide the input: date choices, a text box, a check box, or
+                ' The value type decides the input: date choices, a text box, a check box, or
                 ' a list of the parameter's default values.
-                If strCurParmVal = "9" Or strCurParmVal = "15" Or strCurParmVal = "10" Then
+                If paramtype = FieldValueType.DateField Or paramtype = FieldValueType.DateTimeField Or paramtype = FieldValueType.TimeField Then
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
@@ -55,7 +55,7 @@ Public Class SaveParameters
                     Me.Height = Me.Height + 40
 
                 End If
-                If strCurParmVal = "6" Or strCurParmVal = "7" Then
+                If paramtype = FieldValueType.NumberField Or paramtype = FieldValueType.CurrencyField Then
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
@@ -73,7 +73,7 @@ Public Class SaveParameters
                     Me.Height = Me.Height + 40
 
                 End If
-                If strCurParmVal = "8" Then
+                If paramtype = FieldValueType.BooleanField Then
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
@@ -89,7 +89,7 @@ Public Class SaveParameters
                     Me.Controls.Add(dt)
                     Me.Height = Me.Height + 40
                 End If
-                If strCurParmVal = "11" Then
+                If paramtype = FieldValueType.StringField Then
                     Dim lbl As New Label
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
