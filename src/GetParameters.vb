@@ -10,12 +10,7 @@ Public Class GetParameters
         Me.Text = "Get Parameters For - " & reportname
         Me.LblRepName.Text = reportname
 
-        i = 559
-        If i > 559 Then
-            Me.Width = i
-        Else
-            Me.Width = 559
-        End If
+        Me.Width = 559
         Me.Refresh()
 
         ' The export type list shows only when filenoshow is 1, and it starts on PDF.

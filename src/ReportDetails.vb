@@ -9,9 +9,6 @@ Public Class ReportDetails
         Dim reports As New ReportDocument
         Dim Parameters As ParameterFields
         Dim reptables As Tables
-        Dim reptable As Table
-        Dim RepTableinfo As TableLogOnInfo
-        Dim p As Form = MdiParent
         With Me
             .Text = "Report - " & reportname
             .MaximizeBox = True
@@ -25,7 +22,6 @@ Public Class ReportDetails
         Author.Text = reports.SummaryInfo.ReportAuthor
         Selcriteria.Text = reports.RecordSelectionFormula.ToString
         Parameters = reports.ParameterFields
-        RepTableinfo = Nothing
         ' Switches the first data source connection to Windows authentication; this requires the
         ' report to have at least one connection.
         reports.DataSourceConnections.Item(0).IntegratedSecurity = True

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
-Imports System.Threading
 Imports System.ComponentModel
 
 
@@ -254,13 +253,13 @@ Public Class SelectionForm
             If qfile.Contains("Playlist_") Then
 
                 Dim locnum As Integer
-                locnum = InStr(qfile.ToString, "Playlist_")
+                locnum = InStr(qfile, "Playlist_")
 
 
                 Dim dset As New DataSet()
                 Dim ptable As New DataTable()
 
-                dset.ReadXml(qfile.ToString)
+                dset.ReadXml(qfile)
                 ptable = dset.Tables("playlist")
 
                 Dim treenode As TreeNode
@@ -268,7 +267,7 @@ Public Class SelectionForm
                 ' InStr is 1-based, so locnum + 9 is the first character after the prefix, and the
                 ' length leaves off the last 4 characters. For ...\Playlist_Sales.txt the node
                 ' text is Sales.
-                treenode = LibraryTree.Nodes.Add(Mid(qfile.ToString, locnum + 9, qfile.Length - locnum - 12))
+                treenode = LibraryTree.Nodes.Add(Mid(qfile, locnum + 9, qfile.Length - locnum - 12))
                 treenode.NodeFont = New Font("Arial", 10, FontStyle.Bold)
 
                 ' The node is added before this check, so a playlist saved with no reports still
@@ -392,12 +391,9 @@ Public Class SelectionForm
     Sub getfiledetails(ByVal subdirect As String)
         Dim i As Integer = 0
         Dim fcounter As Integer
-        Dim sname As String = ""
         Dim allFolders As String() = Directory.GetDirectories(subdirect)
         Dim numFolders As Integer = allFolders.Length
         Dim numFiles As Integer
-
-        sname = "Getting List Of Folders"
 
         Dim folders As String
         For Each folders In allFolders
@@ -421,9 +417,8 @@ Public Class SelectionForm
             ProgressBar1.Refresh()
         Next
 
-        MDIParent1.StatusStrip.Items(1).Visible = True
+        MDIParent1.SearchProgressBar.Visible = True
 
-        Dim di As New IO.DirectoryInfo(subdirect)
         Dim strArray() As String
         Dim sfile As String
         strArray = Directory.GetFiles(subdirect)
@@ -443,7 +438,7 @@ Public Class SelectionForm
             ' report is dropped in addfiletolibrary.
             If sfile.Contains(".rpt") Then
 
-                addfiletolibrary(sfile.ToString)
+                addfiletolibrary(sfile)
 
             End If
 
@@ -504,15 +499,6 @@ Public Class SelectionForm
         If e.Button = Windows.Forms.MouseButtons.Left And e.Clicks = 1 Then
 
             If ht.RowIndex >= 0 Then
-
-                Dim filelistarray(100) As String
-                Dim ii As Integer
-
-                For ii = 0 To (ReportList.SelectedRows.Count - 1)
-                    filelistarray(ii) = ReportList.SelectedRows(ii).Cells("reportpath").Value & "\" & _
-          ReportList.SelectedRows(ii).Cells("reportname").Value
-
-                Next
 
                 ' A single left press on a row selects it and starts dragging it to a playlist.
                 ' DoDragDrop returns only when the drag ends, and the drop handler reads
@@ -752,8 +738,6 @@ Public Class SelectionForm
 
                 crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
 
-                crParameterFieldDefinitions = creport.DataDefinition.ParameterFields
-
                 If paramrow Is Nothing OrElse paramrow.Length = 0 Then
 
                     ' Without saved rules the values are asked as Run Report asks them.
@@ -934,11 +918,10 @@ Public Class SelectionForm
     ''' adds one library row. Name and folder are stored separately, and other code rebuilds the
     ''' path as reportpath &amp; "\" &amp; reportname.
     ''' </summary>
-    Sub addfiletolibrary(ByVal filedetails As String)
+    Sub addfiletolibrary(ByVal filepath As String)
 
         Dim acount As Integer
 
-        Dim filepath As String
         Dim parent As String
         Dim cmprstring As String = Nothing
 
@@ -949,7 +932,6 @@ Public Class SelectionForm
         Dim filename As String
         Dim databasevar As String
 
-        filepath = filedetails
         acount = filepath.Length
         newrep = New ReportDocument
 
@@ -976,7 +958,6 @@ Public Class SelectionForm
             ' A report with no data source connection throws here. Like a file that fails to load,
             ' it is then skipped by the empty Catch with no message.
             databasevar = newrep.DataSourceConnections(0).DatabaseName
-            Dim rparameters As ParameterFields = newrep.ParameterFields
             crdescription = newrep.SummaryInfo.ReportComments
 
             addtodataset(filename, crdescription, userinfovar, databasevar, datetimevar, parent, ReportDS, Reportdt)
@@ -1309,8 +1290,7 @@ Public Class SelectionForm
 
         Else
 
-            Dim filelistcounter As Integer
-            Dim freport As String = fullpath
+            Dim lengthnum As Integer
             Dim tcount As String = Nothing
             Dim tcountstring As String = Nothing
             tcountstring = fullpath.Length
@@ -1322,7 +1302,7 @@ Public Class SelectionForm
 
             ' Same backslash scan as in addfiletolibrary: filename is the part after the last "\".
             filename = Mid(fullpath, tcountstring + 2, fullpath.Length - tcountstring + 1)
-            filelistcounter = filename.Length - 4
+            lengthnum = filename.Length - 4
 
             Dim diskfile As DiskFileDestinationOptions
 
@@ -1409,25 +1389,25 @@ Public Class SelectionForm
                         Case Is = "PDF"
                             cexportoptions.ExportFormatType = ExportFormatType.PortableDocFormat
 
-                            exportdestination = selfolders & "\" & Mid(filename, 1, filelistcounter) & _
+                            exportdestination = selfolders & "\" & Mid(filename, 1, lengthnum) & _
                                             ryear & rmonth & rday & ".Pdf"
 
                         Case Is = "Microsoft Word"
                             cexportoptions.ExportFormatType = ExportFormatType.WordForWindows
 
-                            exportdestination = selfolders & "\" & Mid(filename, 1, filelistcounter) & _
+                            exportdestination = selfolders & "\" & Mid(filename, 1, lengthnum) & _
                                 ryear & rmonth & rday & ".Doc"
 
                         Case Is = "Microsoft Excel"
                             cexportoptions.ExportFormatType = ExportFormatType.Excel
 
-                            exportdestination = selfolders & "\" & Mid(filename, 1, filelistcounter) & _
+                            exportdestination = selfolders & "\" & Mid(filename, 1, lengthnum) & _
                               ryear & rmonth & rday & ".Xls"
 
                         Case Is = "HTML"
                             cexportoptions.ExportFormatType = ExportFormatType.HTML40
 
-                            exportdestination = selfolders & "\" & Mid(filename, 1, filelistcounter) & _
+                            exportdestination = selfolders & "\" & Mid(filename, 1, lengthnum) & _
                                ryear & rmonth & rday & ".HTML"
 
                     End Select
@@ -2048,8 +2028,6 @@ Public Class SelectionForm
                     Dim exportdestination As String
                     Dim filnam As String
 
-                    Dim filename As String
-
                     rday = Today.Day
                     rmonth = Today.Month
                     ryear = Today.Year
@@ -2062,9 +2040,6 @@ Public Class SelectionForm
                         rday = "0" + rday
                     End If
 
-                    lengthnum = reportname.Length - 4
-
-                    filecounter = Nothing
                     fcounterstring = reportname.Length
 
                     While filecounter <> "\"
@@ -2114,12 +2089,6 @@ Public Class SelectionForm
                     diskfile.DiskFileName = exportdestination
 
                     Dim fles As New FileInfo(exportdestination)
-
-                    If fles.Exists = True Then
-                        File.Delete(exportdestination)
-                    End If
-
-                    cexportoptions.DestinationOptions = diskfile
 
                     If fles.Exists = True Then
                         File.Delete(exportdestination)
@@ -2318,8 +2287,8 @@ Public Class SelectionForm
     End Sub
 
     ''' <summary>
-    ''' crystalreptest is loaded only to count parameters. Reports with or without parameters run
-    ''' producereport on the calling thread, which owns the grid and creport.
+    ''' crystalreptest is loaded first, so a file that does not load as a report is not exported.
+    ''' producereport runs on the calling thread, which owns the grid and creport.
     ''' </summary>
     Sub runexecsave()
 
@@ -2340,18 +2309,7 @@ Public Class SelectionForm
                     crystalreptest.Load(fullpath, OpenReportMethod.OpenReportByTempCopy)
 
                     If checkreportsecurity(reportname) = True Then
-                        Dim goridform As ParameterFields = crystalreptest.ParameterFields
-                        Dim rtest() As String = Nothing
-
-                        If goridform.Count > 0 Then
-
-                            producereport()
-
-                        Else
-
-                            producereport()
-                        End If
-
+                        producereport()
                     End If
 
                 Catch ex As Exception

@@ -19,13 +19,10 @@ Public Class ShowReport
 
 
     Private Sub ShowReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim mdiForm As System.Windows.Forms.Form = Me.MdiParent
-        Dim crReportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         ' The viewer shows creport as it stands, so parameter values must be applied before this
         ' form loads.
-        crReportDocument = creport
         Try
-            CRViewer.ReportSource = crReportDocument
+            CRViewer.ReportSource = creport
             CRViewer.ShowGroupTree()
 
             With Me
@@ -41,8 +38,5 @@ Public Class ShowReport
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
-        ' This clears only the local reference; the viewer still holds the report through
-        ' ReportSource.
-        crReportDocument = Nothing
     End Sub
 End Class
