@@ -37,7 +37,7 @@ Partial Class SelectionForm
         Me.BtnAddReport = New System.Windows.Forms.Button
         Me.newRepDiag = New System.Windows.Forms.OpenFileDialog
         Me.reportfolder = New System.Windows.Forms.FolderBrowserDialog
-        Me.Add = New System.Windows.Forms.Button
+        Me.BtnAddPlaylist = New System.Windows.Forms.Button
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.RunReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ViewDetails = New System.Windows.Forms.ToolStripMenuItem
@@ -220,16 +220,16 @@ Partial Class SelectionForm
         '
         Me.newRepDiag.Filter = "Cystal Reports (*.rpt)|*.rpt"
         '
-        'Add
+        'BtnAddPlaylist
         '
-        Me.Add.BackColor = System.Drawing.Color.White
-        Me.Add.Location = New System.Drawing.Point(172, 74)
-        Me.Add.Margin = New System.Windows.Forms.Padding(4)
-        Me.Add.Name = "Add"
-        Me.Add.Size = New System.Drawing.Size(50, 24)
-        Me.Add.TabIndex = 99
-        Me.Add.Text = "Add"
-        Me.Add.UseVisualStyleBackColor = False
+        Me.BtnAddPlaylist.BackColor = System.Drawing.Color.White
+        Me.BtnAddPlaylist.Location = New System.Drawing.Point(172, 74)
+        Me.BtnAddPlaylist.Margin = New System.Windows.Forms.Padding(4)
+        Me.BtnAddPlaylist.Name = "BtnAddPlaylist"
+        Me.BtnAddPlaylist.Size = New System.Drawing.Size(50, 24)
+        Me.BtnAddPlaylist.TabIndex = 99
+        Me.BtnAddPlaylist.Text = "Add"
+        Me.BtnAddPlaylist.UseVisualStyleBackColor = False
         '
         'ContextMenuStrip2
         '
@@ -619,7 +619,7 @@ Partial Class SelectionForm
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.BtnClearFilter)
         Me.Controls.Add(Me.ButtonStrip)
-        Me.Controls.Add(Me.Add)
+        Me.Controls.Add(Me.BtnAddPlaylist)
         Me.Font = New System.Drawing.Font("Calibri", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -656,7 +656,7 @@ Partial Class SelectionForm
     Friend WithEvents newRepDiag As System.Windows.Forms.OpenFileDialog
     Friend WithEvents RunSaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents reportfolder As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents Add As System.Windows.Forms.Button
+    Friend WithEvents BtnAddPlaylist As System.Windows.Forms.Button
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents RunReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ViewDetails As System.Windows.Forms.ToolStripMenuItem

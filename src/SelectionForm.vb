@@ -1750,7 +1750,7 @@ Public Class SelectionForm
     End Sub
 
 
-    Private Sub Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Add.Click
+    Private Sub BtnAddPlaylist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddPlaylist.Click
         addnewplaylisttotree()
     End Sub
 

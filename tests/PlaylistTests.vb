@@ -6,7 +6,7 @@ Public Class PlaylistTests
 
     Private Shared Function NewPlaylist(ByVal sel As SelectionForm, ByVal name As String) As TreeNode
         sel.NewPlayList.Text = name
-        sel.Add.PerformClick()
+        sel.BtnAddPlaylist.PerformClick()
         Return sel.LibraryTree.Nodes(sel.LibraryTree.Nodes.Count - 1)
     End Function
 
