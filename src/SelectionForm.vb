@@ -973,12 +973,11 @@ Public Class SelectionForm
     End Sub
 
     ''' <summary>
-    ''' Adds a row unless one with the same name and folder exists. c1 to c6 are name, description,
-    ''' author, database, added date and folder.
+    ''' Adds a row unless one with the same name and folder exists.
     ''' </summary>
-    Sub addtodataset(ByVal c1 As String, ByVal c2 As String, ByVal c3 As String, _
-                     ByVal c4 As String, ByVal C5 As String, ByVal c6 As String, _
-                     ByVal tablename As DataSet, ByVal repdt As DataTable)
+    Sub addtodataset(ByVal repname As String, ByVal repdescription As String, ByVal repauthor As String, _
+                     ByVal repdatabase As String, ByVal repdate As String, ByVal reppath As String, _
+                     ByVal targetds As DataSet, ByVal repdt As DataTable)
 
 
 
@@ -986,43 +985,42 @@ Public Class SelectionForm
 
 
         Dim findstring As String
-        findstring = "reportname ='" & filtertext(c1) & _
-                           "' AND reportpath = '" & filtertext(c6) & "'"
+        findstring = "reportname ='" & filtertext(repname) & _
+                           "' AND reportpath = '" & filtertext(reppath) & "'"
         Dim i As Integer = repdt.Select(findstring).Length
 
         If i = 0 Then
-            dr2 = tablename.Tables(0).NewRow()
-            dr2("reportname") = c1
+            dr2 = targetds.Tables(0).NewRow()
+            dr2("reportname") = repname
 
             ' In VB an empty string also equals Nothing, so both missing and empty fields are
             ' stored as a single space.
-            If c2 = Nothing Then
-                c2 = " "
+            If repdescription = Nothing Then
+                repdescription = " "
             End If
 
-            dr2("reportdescription") = c2
+            dr2("reportdescription") = repdescription
 
-            If c3 = Nothing Then
-                c3 = " "
+            If repauthor = Nothing Then
+                repauthor = " "
             End If
 
-            If C5 = Nothing Then
-                C5 = " "
+            If repdate = Nothing Then
+                repdate = " "
             End If
 
-            If c4 = Nothing Then
-                c4 = " "
+            If repdatabase = Nothing Then
+                repdatabase = " "
             End If
 
-            dr2("reportauthor") = c3
-            dr2("reportdatabase") = c4
-            dr2("addeddate") = C5
-            dr2("reportpath") = c6
+            dr2("reportauthor") = repauthor
+            dr2("reportdatabase") = repdatabase
+            dr2("addeddate") = repdate
+            dr2("reportpath") = reppath
 
-            tablename.Tables(0).Rows.Add(dr2)
+            targetds.Tables(0).Rows.Add(dr2)
 
             ReportList.Update()
-            repdt = tablename.Tables(0)
 
         Else
             ' The duplicate message is not shown when a report was passed in at start-up.
@@ -1671,9 +1669,9 @@ Public Class SelectionForm
     ''' reloads the file so Reportdt and the grid match what was saved.
     ''' </summary>
     Sub writexml()
-        Dim dss2 As New DataSet
+        Dim libraryds As New DataSet
 
-        Dim playlistdt As New DataTable("Reports")
+        Dim librarydt As New DataTable("Reports")
         Dim reportcolumn As DataColumn
         Dim dr As DataRow
         Dim reportcolumn2 As DataColumn
@@ -1685,36 +1683,36 @@ Public Class SelectionForm
         reportcolumn = New DataColumn("reportname")
         reportcolumn.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn)
+        librarydt.Columns.Add(reportcolumn)
 
         reportcolumn2 = New DataColumn("reportdescription")
         reportcolumn2.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn2)
+        librarydt.Columns.Add(reportcolumn2)
 
         reportcolumn3 = New DataColumn("reportauthor")
-        reportcolumn2.DataType = Type.GetType("System.String")
+        reportcolumn3.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn3)
+        librarydt.Columns.Add(reportcolumn3)
 
         reportcolumn4 = New DataColumn("reportdatabase")
-        reportcolumn2.DataType = Type.GetType("System.String")
+        reportcolumn4.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn4)
+        librarydt.Columns.Add(reportcolumn4)
 
         reportcolumn5 = New DataColumn("addeddate")
-        reportcolumn2.DataType = Type.GetType("System.String")
+        reportcolumn5.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn5)
+        librarydt.Columns.Add(reportcolumn5)
 
         reportcolumn6 = New DataColumn("reportpath")
         reportcolumn6.DataType = Type.GetType("System.String")
 
-        playlistdt.Columns.Add(reportcolumn6)
+        librarydt.Columns.Add(reportcolumn6)
         Dim row As Integer
 
         For row = 0 To Reportdt.Rows.Count - 1
-            dr = playlistdt.NewRow()
+            dr = librarydt.NewRow()
             dr("reportname") = Reportdt.Rows(row)("reportname")
             dr("reportdescription") = Reportdt.Rows(row)("reportdescription")
             dr("reportauthor") = Reportdt.Rows(row)(2)
@@ -1722,11 +1720,11 @@ Public Class SelectionForm
             dr("addeddate") = Reportdt.Rows(row)(4)
             dr("reportpath") = Reportdt.Rows(row)("reportpath")
 
-            playlistdt.Rows.Add(dr)
+            librarydt.Rows.Add(dr)
 
         Next
-        dss2.Tables.Add(playlistdt)
-        dss2.WriteXml(datafolder & "\mylibrary.txt")
+        libraryds.Tables.Add(librarydt)
+        libraryds.WriteXml(datafolder & "\mylibrary.txt")
 
         readxml()
     End Sub
