@@ -35,23 +35,23 @@ Public Class SaveParameters
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
                     lbl.AutoSize = True
-                    Dim dt As New ComboBox
-                    dt.Width = 200
-                    dt.Items.Add("Current Date")
-                    dt.Items.Add("Monday Of Last Week")
-                    dt.Items.Add("Sunday Of Last Week")
-                    dt.Items.Add("Monday Of Current Week")
-                    dt.Items.Add("Sunday Of Current Week")
-                    dt.Items.Add("Day 1 Of Current Month")
-                    dt.Items.Add("Last Day Of Current Month")
-                    dt.Location = New Point(160, iloc)
-                    dt.Name = pd.Name
-                    dt.SelectedIndex = 0
+                    Dim field As New ComboBox
+                    field.Width = 200
+                    field.Items.Add("Current Date")
+                    field.Items.Add("Monday Of Last Week")
+                    field.Items.Add("Sunday Of Last Week")
+                    field.Items.Add("Monday Of Current Week")
+                    field.Items.Add("Sunday Of Current Week")
+                    field.Items.Add("Day 1 Of Current Month")
+                    field.Items.Add("Last Day Of Current Month")
+                    field.Location = New Point(160, iloc)
+                    field.Name = pd.Name
+                    field.SelectedIndex = 0
                     ' Each input moves 40 pixels down and adds 40 to the height, so two inputs sit
                     ' at y 330 and 370 and the form becomes 460 high.
                     iloc = iloc + 40
                     Me.Controls.Add(lbl)
-                    Me.Controls.Add(dt)
+                    Me.Controls.Add(field)
                     Me.Height = Me.Height + 40
 
                 End If
@@ -60,15 +60,15 @@ Public Class SaveParameters
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
                     lbl.AutoSize = True
-                    Dim dt As New TextBox
-                    dt.Width = 100
-                    dt.Text = ""
-                    dt.Location = New Point(160, iloc)
-                    dt.Name = pd.Name
+                    Dim field As New TextBox
+                    field.Width = 100
+                    field.Text = ""
+                    field.Location = New Point(160, iloc)
+                    field.Name = pd.Name
 
                     iloc = iloc + 40
                     Me.Controls.Add(lbl)
-                    Me.Controls.Add(dt)
+                    Me.Controls.Add(field)
 
                     Me.Height = Me.Height + 40
 
@@ -78,15 +78,15 @@ Public Class SaveParameters
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
                     lbl.AutoSize = True
-                    Dim dt As New CheckBox
-                    dt.Width = 100
-                    dt.Text = ""
-                    dt.Location = New Point(160, iloc)
-                    dt.Name = pd.Name
+                    Dim field As New CheckBox
+                    field.Width = 100
+                    field.Text = ""
+                    field.Location = New Point(160, iloc)
+                    field.Name = pd.Name
 
                     iloc = iloc + 40
                     Me.Controls.Add(lbl)
-                    Me.Controls.Add(dt)
+                    Me.Controls.Add(field)
                     Me.Height = Me.Height + 40
                 End If
                 If paramtype = FieldValueType.StringField Then
@@ -94,21 +94,21 @@ Public Class SaveParameters
                     lbl.Text = pd.Name
                     lbl.Location = New Point(10, iloc)
                     lbl.AutoSize = True
-                    Dim dt As New ComboBox
-                    dt.Width = 200
-                    dt.Location = New Point(160, iloc)
-                    dt.Name = pd.Name
+                    Dim field As New ComboBox
+                    field.Width = 200
+                    field.Location = New Point(160, iloc)
+                    field.Name = pd.Name
                     Dim zz As Integer = 0
                     For zz = 0 To pd.DefaultValues.Count - 1
                         Dim objParameterDiscreteValue As ParameterDiscreteValue
                         objParameterDiscreteValue = pd.DefaultValues(zz)
-                        dt.Items.Add(objParameterDiscreteValue.Value)
+                        field.Items.Add(objParameterDiscreteValue.Value)
                     Next
                     iloc = iloc + 40
                     ' With no default values the list is empty and the value is typed in.
-                    If dt.Items.Count > 0 Then dt.SelectedIndex = 0
+                    If field.Items.Count > 0 Then field.SelectedIndex = 0
                     Me.Controls.Add(lbl)
-                    Me.Controls.Add(dt)
+                    Me.Controls.Add(field)
                     Me.Height = Me.Height + 40
                 End If
 
@@ -198,10 +198,10 @@ Public Class SaveParameters
                     End Try
                 End If
                 If TypeOf Me.Controls(iloc) Is CheckBox Then
-                    Dim dtp As CheckBox = Me.Controls(iloc)
+                    Dim chk As CheckBox = Me.Controls(iloc)
                     Dim val As String
                     ' The check box is stored as "1" or "0".
-                    If dtp.Checked Then val = "1" Else val = "0"
+                    If chk.Checked Then val = "1" Else val = "0"
                     Try
                         dr("parameter" & zz.ToString) = val
                     Catch ex As Exception
