@@ -40,9 +40,14 @@ Public Class PlaylistTests
         DropOn(sel, target)
     End Sub
 
+    ''' <summary>The rules form that the last drop opened.</summary>
+    Private Shared Function OpenRulesForm() As SaveParameters
+        Return Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+    End Function
+
     ''' <summary>Fills the rules form that a drop opens and saves it.</summary>
     Private Shared Sub SaveRules(ByVal fileType As String, ByVal ParamArray values As String())
-        Dim rules As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+        Dim rules As SaveParameters = OpenRulesForm()
         For i As Integer = 0 To values.Length - 1
             Dim input As Control = rules.Controls(2 + 2 * i)
             If TypeOf input Is ComboBox Then CType(input, ComboBox).SelectedItem = values(i) Else input.Text = values(i)
@@ -122,7 +127,7 @@ Public Class PlaylistTests
                    Dim node As TreeNode = NewPlaylist(sel, "Month End")
                    ' CustomerGroup has no default values: its list is empty and its value typed.
                    Drop(sel, "Invoices.rpt", node)
-                   Dim rulesForm As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   Dim rulesForm As SaveParameters = OpenRulesForm()
                    TypeInto(CType(rulesForm.Controls(2), ComboBox), "3/2/2026")
                    TypeInto(CType(rulesForm.Controls(4), ComboBox), "Trade")
                    rulesForm.BtnSave.PerformClick()
@@ -133,7 +138,7 @@ Public Class PlaylistTests
                    File.Delete(Path.Combine(data.Folder, "playlistdetails.txt"))
                    Directory.CreateDirectory(Path.Combine(data.Folder, "playlistdetails.txt"))
                    Drop(sel, "CustomerList.rpt", node)
-                   rulesForm = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   rulesForm = OpenRulesForm()
                    rulesForm.BtnSave.PerformClick()
                    Assert.Single(d.Messages())
                    Assert.True(rulesForm.Visible)
@@ -194,7 +199,7 @@ Public Class PlaylistTests
                    Assert.Equal({data.Reports & "\StockLevels.rpt"}, node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
 
                    ' Every label and input of the rules form is inside it, covers no other control, and a label shows its whole text.
-                   Dim rules As SaveParameters = Application.OpenForms.OfType(Of SaveParameters)().Last(Function(f) Not f.InvokeRequired)
+                   Dim rules As SaveParameters = OpenRulesForm()
                    Dim shown As Control() = rules.Controls.Cast(Of Control)().ToArray()
                    Assert.Equal(5, shown.Length)
                    For Each c As Control In shown
